@@ -143,7 +143,7 @@ Public Class SVX選択リスト４
             End If
 
             If ListView1.Items(f).Checked = True Then
-                Form1.svx_usd_lst(pt) = 1
+                Form1.SelectedSvxFlags(pt) = 1
             Else
                 MemSet2(SVX_TOP, f * &H40 + &H20, 0, &H20)
             End If

@@ -43,10 +43,10 @@ Partial Public Class Form1
 
         If FROM_CHRサイズ = 0 Then CHR記録SW = 1
 
-        旧アドレス１ = PRGデータ(PRGサイズ - 4)
-        旧アドレス２ = PRGデータ(PRGサイズ - 3)
+        旧アドレス1 = PRGデータ(PRGサイズ - 4)
+        旧アドレス2 = PRGデータ(PRGサイズ - 3)
 
-        再生開始位置 = &H70000 + 旧アドレス１ + (旧アドレス２ * &H100)
+        再生開始位置 = &H70000 + 旧アドレス1 + (旧アドレス2 * &H100)
         ' The target is &H70000 plus the little-endian word four bytes from the end of PRGデータ, so
         ' 00 C0 gives &H7C000. These 13 bytes are written even when the function later returns -1.
         WRKデータ(再生開始位置 + 0) = &HA9

@@ -92,7 +92,11 @@ Partial Public Class Form1
 
             FieldDefinitions.FLD_GET_OBJ()
 
-            System.Diagnostics.Process.GetCurrentProcess.PriorityClass = System.Diagnostics.ProcessPriorityClass.High
+            Try
+                System.Diagnostics.Process.GetCurrentProcess.PriorityClass = System.Diagnostics.ProcessPriorityClass.High
+            Catch ex As System.ComponentModel.Win32Exception
+                '優先度を上げる権限が無い場合（一般ユーザ）はそのまま続ける
+            End Try
 
 
 

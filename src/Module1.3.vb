@@ -1,14 +1,4 @@
 Partial Module Module1
-    Public Const GPFW_SET = &H10
-    Public Const GPFW_GET = &H20
-    Public Const GPFW_WRITE = &H30
-    Public Const GPFW_WRITEX = &HB0
-    Public Const GPFW_READ = &H40
-    Public Const GPFW_BREAD = &H60
-    Public Const IndexA = &HA
-    Public Const IndexB = &HB
-    Public Const IndexC = &HC
-    Public Const SFC_RAM_W_LO = &HD
 
     'カメレオンＵＳＢへデータの書き込み
     Public Function カメレオンデータ書込(ByVal buf As Byte(), ByVal len As Integer) As Integer

@@ -1,6 +1,5 @@
 Partial Module Module1
 
-    Public Const SFC_RAM_W_LO As Integer = &HD
 
 
     ''' <summary>

@@ -3,16 +3,6 @@ Imports System.IO
 Partial Module Module1
 
 
-    Public Const GPFW_SET As Integer = &H10
-    Public Const GPFW_GET As Integer = &H20
-    Public Const GPFW_WRITE As Integer = &H30
-    Public Const GPFW_WRITE2 As Integer = &H90
-    Public Const GPFW_WRITE3 As Integer = &HA0
-    Public Const GPFW_WRITEX As Integer = &HB0
-    Public Const GPFW_BWRITE As Integer = &H50
-    Public Const GPFW_BREAD As Integer = &H60
-    Public Const GPFW_BUS As Integer = &HF0
-    Public Const SFC_RAM_W_LO As Integer = &HD
 
 
 

@@ -3,16 +3,6 @@ Partial Module Module1
     ''' These constants are used both as patch byte values and as array indices in the map1_*
     ''' helpers, so changing one changes the bytes written into the image.
     ''' </summary>
-    Public Const GPFW_SET As Integer = &H10
-    Public Const GPFW_GET As Integer = &H20
-    Public Const GPFW_WRITE3 As Integer = &HA0
-    Public Const GPFW_READ As Integer = &H40
-    Public Const GPFW_BREAD As Integer = &H60
-    Public Const GPFW_BUS As Integer = &HF0
-    Public Const IndexA As Integer = &HA
-    Public Const IndexB As Integer = &HB
-    Public Const IndexC As Integer = &HC
-    Public Const SFC_RAM_W_LO As Integer = &HD
 
     'MMC3のｱﾄﾞﾚｽ表ｾｯﾄ
     ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''

@@ -3,22 +3,8 @@ Option Explicit On
 
 Partial Module Module1
 
-    '要求コード(SET) GPIO FireWire
-    Public Const GPFW_SET As Integer = &H10
-    '要求コード(GET) GPIO FireWire
-    Public Const GPFW_GET As Integer = &H20
-    '要求コード(GET) GPIO FireWire
-    Public Const GPFW_READ As Integer = &H40
-    '要求コード(SET) GPIO FireWire
-    Public Const GPFW_BWRITE As Integer = &H50
-    '要求コード(SET) GPIO FireWire
-    Public Const GPFW_BUS As Integer = &HF0
 
-    Public Const SFC_RAM_W_LO As Integer = &HD
 
-    Public Const IndexA As Integer = &HA
-    Public Const IndexB As Integer = &HB
-    Public Const IndexC As Integer = &HC
 
     ''' <summary>
     ''' Rewrites each LDA $4032 (AD 32 40) at the listed positions of a recognised title into JSR

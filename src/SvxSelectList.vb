@@ -112,7 +112,7 @@ Public Class SVX選択リスト
                 j = j - 1
             End If
             If ListView1.Items(i).Checked = True Then
-                Form1.svx_usd_lst(j) = 1
+                Form1.SelectedSvxFlags(j) = 1
             Else
                 MemSet2(SVX_TOP, 32 + j * 64, 0, 32)
             End If

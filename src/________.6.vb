@@ -48,12 +48,12 @@ Partial Public Class マルチカート選択
 
         ' The user menu-code table is checked first, so a user glyph replaces the built-in one.
         ' Its entries are 16 bytes apart, but only the first 8 are copied.
-        If ﾒﾆｭｰｺｰﾄﾞ_ﾃﾞｰﾀ件数 <> 0 Then
-            For カウンタ = 0 To (ﾒﾆｭｰｺｰﾄﾞ_ﾃﾞｰﾀ件数 - 1)
+        If メニューコード_データ件数 <> 0 Then
+            For カウンタ = 0 To (メニューコード_データ件数 - 1)
 
-                If ﾒﾆｭｰｺｰﾄﾞ_漢字ﾃﾞｰﾀ(カウンタ) = 文字 Then
-                    オフセット = ﾒﾆｭｰｺｰﾄﾞ_16進ﾃﾞｰﾀ(カウンタ) * 16
-                    MemCopy2(ﾕｰｻﾞﾌｫﾝﾄ, オフセット, フォントビット, 0, 8)
+                If メニューコード_漢字データ(カウンタ) = 文字 Then
+                    オフセット = メニューコード_16進データ(カウンタ) * 16
+                    MemCopy2(ユーザフォント, オフセット, フォントビット, 0, 8)
 
                     Return 0
                 End If
