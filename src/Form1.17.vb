@@ -99,34 +99,16 @@ Partial Public Class マルチカート選択
         Dim 登録数 As Integer
 
         Dim マッパ初期設定 As Byte
-        Dim INIデータ() As Byte
-        Dim カウント大文字 As String
 
         Dim prg_tmp As Byte
         Dim chr_tmp As Byte
         Dim tmp_ctrl As Byte
         Dim prg_cnt As Byte
 
-        ダンプ区分 = 0
-
-        If 書込区分 = 0 And オープンＳＷ = 0 Then
-            Call MsgBox("ＰＩＣ３２ＵＳＢ装置を使用出来ません")
+        If マルチカート書込準備(書込区分) <> 0 Then
             マルチカート書込実行_R1 = 1
             Exit Function
         End If
-        書込中止SW = 0
-
-        戻り値 = セグメント開始表示(1)     '每バンクの先頭転送ページ表示
-        If 戻り値 <> 0 Then
-            マルチカート書込実行_R1 = 1
-            Exit Function
-        End If
-
-        ' All 1MB of PRG2 and CHR2 starts as 255, and the $6000 data starts as 0. Pages still
-        ' equal to FFデータ are skipped by the write loops.
-        Call MemSet(PRG2データ, 255, 1024 * 1024)
-        Call MemSet(CHR2データ, 255, 1024 * 1024)
-        Call MemSet(Address6000Data, 0, 8192)
 
         If FROM_PRGサイズ <> 512 * 1024 Then
             戻り値 = ロードＦＬＤ("R1_9992", FieldDefinitions.R1_9992)
@@ -152,19 +134,11 @@ Partial Public Class マルチカート選択
         ' loaded games and they pack without gaps.
         For カウント = 0 To 最大PRGページ数 - 1
             If 選択ファイル名(カウント).Text = "" Then
-                PRGページ数表示(カウント).Text = ""
-                CHRページ数表示(カウント).Text = ""
-                表示タイトル名(カウント).Text = ""
-                選択番号(カウント).Text = ""
-                マッパ表示(カウント).Text = ""
+                Call マルチカート行クリア(カウント)
             Else
                 戻り値 = マルチカート_ファイル読込(選択ファイル名(カウント).Text, カウント, 0)
                 If 戻り値 <> 0 Then
-                    PRGページ数表示(カウント).Text = ""
-                    CHRページ数表示(カウント).Text = ""
-                    表示タイトル名(カウント).Text = ""
-                    選択番号(カウント).Text = ""
-                    マッパ表示(カウント).Text = ""
+                    Call マルチカート行クリア(カウント)
                 Else
                     選択番号(カウント).Text = PRGページ数
 
@@ -179,14 +153,7 @@ Partial Public Class マルチカート選択
                         Address6000Data(&HE00 + (登録数 * 8) + 6) = PRGデータ(&H3FFC)
                         Address6000Data(&HE00 + (登録数 * 8) + 7) = PRGデータ(&H3FFD)
                     End If
-                    ' Patches apply to the WRKデータ copy, which is what gets packed.
-                    Call MemCopy2(PRGデータ, 0, WRKデータ, 0, PRGサイズ)
-
-                    If Form1.拡張コントローラ使用ボタン.Checked And マッパー番号 <> 20 Then
-                        Call 拡張コントローラ変更(WRKデータ, &H6EE4)
-                    End If
-
-                    処理対象ファイル名 = 選択ファイル名(カウント).Text
+                    Call マルチカート作業データ作成(カウント)
 
                     If マッパー番号 = 2 Then
                         Call MsgBox("Nin1はマッパー２には対応していません")
@@ -266,10 +233,7 @@ Partial Public Class マルチカート選択
                     End If
 
                     Address6000Data(&HE00 + (登録数 * 8) + 4) = マッパー番号
-                    ReDim INIデータ(32)
-                    Call ファミコン文字変換(表示タイトル名(カウント).Text, INIデータ, カウント)
-                    カウント大文字 = UCase(表示タイトル名(カウント).Text)
-                    Call MemCopy2(INIデータ, 0, Address6000Data, &H1000 + (登録数 * &H20), 20)
+                    Call マルチカートタイトル登録(カウント, 登録数)
 
                     ' The packed copy's reset vector now points to &H6010 (low byte &H10 first).
                     ' The original is kept in entry bytes 6 and 7.
@@ -370,14 +334,7 @@ Partial Public Class マルチカート選択
         Call LIST_MSG("PRG割り当てページ数:" & (PRG2サイズ \ (16 * 1024)))
         Call LIST_MSG("CHR割り当てページ数:" & (CHR2サイズ \ (8 * 1024)))
 
-        戻り値 = セグメント開始表示(0)                          '先頭転送ページ表示
-        If 戻り値 <> 0 Then
-            マルチカート書込実行_R1 = 1
-            Exit Function
-        End If
-
-        戻り値 = セグメント最終チェック()
-        If 戻り値 <> 0 Then
+        If マルチカート割当確認() <> 0 Then
             マルチカート書込実行_R1 = 1
             Exit Function
         End If
@@ -432,12 +389,7 @@ Partial Public Class マルチカート選択
             マルチカート書込実行_R1 = 0
             Exit Function
         End If
-        Call 書込予想時間算出()
-        Call 書込予想時間算出２(20 + ((PRG2サイズ + CHR2サイズ) \ 1024) \ 速度率)
-        戻り値 = MsgBox("ＲＡＭカセットの書き込みを開始しますか？" & vbCrLf & " 書き込み予想時間:" &
-                                              書込予想時間算出２(20 + ((PRG2サイズ + CHR2サイズ) \ 1024) \ 速度率), MsgBoxStyle.YesNo)
-        ' 7 is the No answer of MsgBox.
-        If 戻り値 = 7 Then
+        If マルチカート書込確認() <> 0 Then
             マルチカート書込実行_R1 = 1
             Exit Function
         End If
@@ -679,10 +631,430 @@ Partial Public Class マルチカート選択
             Call ＲＯＭマッパー１_バンク切替(&HFFFF, &H0, 3)
         End If
 
+        Call マルチカートＲＡＭデータ書込()
+
+    End Function
+
+    '-------------------------------------------------------------------
+    '  Ｎｉｎ１書込の共通部分（マッパー１・マッパー５で同じ手順）
+    '-------------------------------------------------------------------
+    ''' <summary>
+    ''' 書込区分 0 は装置が開いていること。行を読み直して開始ページを表示し、PRG2・CHR2 を 255、$6000 データを 0 にする
+    ''' （書き込みでは 255 のままのページを飛ばす）。中断は 1。
+    ''' </summary>
+    Private Function マルチカート書込準備(ByVal 書込区分 As Integer) As Integer
+        ダンプ区分 = 0
+
+        If 書込区分 = 0 And オープンＳＷ = 0 Then
+            Call MsgBox("ＰＩＣ３２ＵＳＢ装置を使用出来ません")
+            Return 1
+        End If
+        書込中止SW = 0
+
+        If セグメント開始表示(1) <> 0 Then     '每バンクの先頭転送ページ表示
+            Return 1
+        End If
+
+        Call MemSet(PRG2データ, 255, 1024 * 1024)
+        Call MemSet(CHR2データ, 255, 1024 * 1024)
+        Call MemSet(Address6000Data, 0, 8192)
+        Return 0
+    End Function
+
+    'ファイルの無い行・読めなかった行の表示を消す
+    Private Sub マルチカート行クリア(ByVal 行 As Integer)
+        PRGページ数表示(行).Text = ""
+        CHRページ数表示(行).Text = ""
+        表示タイトル名(行).Text = ""
+        選択番号(行).Text = ""
+        マッパ表示(行).Text = ""
+    End Sub
+
+    '変更は WRKデータ の写しに行い、詰め込むのもそれ（拡張コントローラ変更、CRC表の照合用ファイル名）
+    Private Sub マルチカート作業データ作成(ByVal 行 As Integer)
+        Call MemCopy2(PRGデータ, 0, WRKデータ, 0, PRGサイズ)
+
+        If Form1.拡張コントローラ使用ボタン.Checked And マッパー番号 <> 20 Then
+            Call 拡張コントローラ変更(WRKデータ, &H6EE4)
+        End If
+
+        処理対象ファイル名 = 選択ファイル名(行).Text
+    End Sub
+
+    'メニューのタイトル（$6000 データの &H1000 から 32 バイト毎）
+    Private Sub マルチカートタイトル登録(ByVal 行 As Integer, ByVal 登録数 As Integer)
+        Dim INIデータ(32) As Byte
+
+        Call ファミコン文字変換(表示タイトル名(行).Text, INIデータ, 行)
+        Call MemCopy2(INIデータ, 0, Address6000Data, &H1000 + (登録数 * &H20), 20)
+    End Sub
+
+    '開始ページを表示し直し、割当が制限内かを調べる。だめなら 1
+    Private Function マルチカート割当確認() As Integer
+        If セグメント開始表示(0) <> 0 Then        '先頭転送ページ表示
+            Return 1
+        End If
+        If セグメント最終チェック() <> 0 Then
+            Return 1
+        End If
+        Return 0
+    End Function
+
+    '書き込みを始めるかを尋ねる。いいえ(7)なら 1
+    Private Function マルチカート書込確認() As Integer
+        Dim 戻り値 As Integer
+
+        Call 書込予想時間算出()
+        Call 書込予想時間算出２(20 + ((PRG2サイズ + CHR2サイズ) \ 1024) \ 速度率)
+        戻り値 = MsgBox("ＲＡＭカセットの書き込みを開始しますか？" & vbCrLf & " 書き込み予想時間:" &
+                                              書込予想時間算出２(20 + ((PRG2サイズ + CHR2サイズ) \ 1024) \ 速度率), MsgBoxStyle.YesNo)
+        If 戻り値 = 7 Then
+            Return 1
+        End If
+        Return 0
+    End Function
+
+    '$6000 データをカセットのＲＡＭに書き、前後を読み取って表示する
+    Private Sub マルチカートＲＡＭデータ書込()
         Call マッパー番号_000_読取(読取データ, &H6000, &H2000, 1, 0, 3, 15, LIST1)
         Call rom_ram_put_string(Address6000Data, &H6000, &H2000)       'ＲＡＭ書込み
         Call マッパー番号_000_読取(読取データ, &H6000, &H2000, 1, 0, 3, 15, LIST1)
+    End Sub
 
+    '-------------------------------------------------------------------
+    '  マッパー５カセットのＮｉｎ１書込
+    '-------------------------------------------------------------------
+    ''' <summary>
+    ''' マッパー５【…】用。R1 と同じ枠で、ゲームは 8KB ページ単位にページ 0 から詰める（最大PRGページ数まで、行は 64 まで）。
+    ''' n = FROM_PRGサイズ \ 8192 として最後の４ページは n-4:NSF 情報(行毎 32 バイト)、n-3:マッパー別ルーチン(C000_REC)、
+    ''' n-2:メニュー画像(＋０Ｍ)、n-1:$6000 データ(メニュー)。ＣＨＲの有るカセットはゲームのＣＨＲをＣＨＲ側に詰め、最後の
+    ''' ＣＨＲページにメニュー画像を置く（CHR2サイズ = FROM_CHRサイズ）。＋０Ｍは各ゲームのＣＨＲをＰＲＧの後に続け CHR2サイズ は 0。
+    ''' $6000 データ: (1)ＲＡＭタイプ (2)登録数 (3)メニュー画像のページ、&amp;H800 文字コード表、&amp;H900 文字表、&amp;HE00 から
+    ''' ８バイト毎に +0,+1 リセットベクタ(上位は And &amp;H7F)、+2 PRG開始ページ、+3 PRGページ数、+4 CHR開始ページ、
+    ''' +5 内部マッパー番号、+6 ミラー反転フラグ、+7 ルーチン番号(C000_REC の 1KB 単位、無しは &amp;HFF)、&amp;H1000 から 32 バイト毎にタイトル。
+    ''' 書込区分 1 はカセットに触れずに戻る。0:正常 1:中断
+    ''' </summary>
+    Public Function マルチカート書込実行_R5(ByVal 書込区分 As Integer) As Integer
+        Dim 戻り値 As Integer
+        Dim カウント As Integer
+        Dim i As Integer
+        Dim 登録数 As Integer
+        Dim 位置 As Integer
+        Dim 全ページ数 As Integer
+        Dim ＣＨＲ位置 As Integer
+        Dim ルーチン() As Byte
+        Dim 文字表() As Byte
+
+        If マルチカート書込準備(書込区分) <> 0 Then
+            Return 1
+        End If
+
+        戻り値 = ロードＦＬＤ("R5_000", FieldDefinitions.R5_000)
+        Call MemCopy2(FieldDefinitions.R5_000, 0, Address6000Data, 0, 戻り値)
+        Call MemSet2(Address6000Data, &H1000, 0, 4080)          'タイトル領域（最後の16バイトは残す）
+        Call MemSet(C000_REC, 0, 8192)
+        Call MemSet(C000_MAP_LST, &HFF, 17)
+
+        全ページ数 = FROM_PRGサイズ \ 8192
+        PRG2サイズ = 0
+        CHR2サイズ = 0
+        登録数 = 0
+
+        For カウント = 0 To Math.Min(最大PRGページ数, 最大作成テーブル数) - 1
+            If 選択ファイル名(カウント).Text = "" Then
+                Call マルチカート行クリア(カウント)
+            ElseIf マルチカート_ファイル読込(選択ファイル名(カウント).Text, カウント, 0) <> 0 Then
+                Call マルチカート行クリア(カウント)
+            Else
+                NIN1_EXE_NO = カウント
+                Call マルチカート作業データ作成(カウント)
+
+                '行毎のＣＲＣ（CRCSET の指定が優先）
+                Call CRC設定()
+                For i = 0 To CRCSET_CTR - 1
+                    If StrComp(処理対象ファイル名, CRCSET_NAM(i), CompareMethod.Text) = 0 Then
+                        Crc = CRCSET_CRC(i)
+                        Exit For
+                    End If
+                Next
+                get_crc_lst(カウント) = Crc
+
+                'バンク切替の書込は ＥＸＲＡＭ($5C00) のマッパー別ルーチンの呼出に変える
+                バンクアドレス変更Ｈ = &H5C
+                If マッパー別変更チェック() <> 0 Then
+                    Call MsgBox(表示タイトル名(カウント).Text & "は対応していません")
+                End If
+                Call XTM処理(選択ファイル名(カウント).Text, マッパー番号, カウント)
+
+                ' ＋０Ｍ はＣＨＲもＰＲＧ側に置くので、その分も含めて収まるかを詰める前に調べる
+                ＣＨＲ位置 = 0
+                If FROM_CHRサイズ = 0 Then ＣＨＲ位置 = CHRサイズ
+                If PRG2サイズ + PRGサイズ + ＣＨＲ位置 > 最大PRGページ数 * 8192 Or
+                   (FROM_CHRサイズ <> 0 And CHR2サイズ + CHRサイズ > FROM_CHRサイズ - 8192) Then
+                    Call LIST_MSG("ＲＡＭのサイズを超えました")
+                    Return 1
+                End If
+
+                位置 = &HE00 + 登録数 * 8
+                Address6000Data(位置 + 0) = PRGデータ(PRGサイズ - 4)
+                Address6000Data(位置 + 1) = PRGデータ(PRGサイズ - 3) And &H7F
+                Address6000Data(位置 + 2) = PRG2サイズ \ 8192
+                Address6000Data(位置 + 3) = PRGサイズ \ 8192
+                Address6000Data(位置 + 5) = 内部マッパー番号変換処理(マッパー番号, カウント)
+                Address6000Data(位置 + 6) = ((NESヘダー(6) And 1) + 1) And 1
+                If マッパー番号 = &HFF Then
+                    NsfHeaderList(32 * カウント + 2) = PRG2サイズ \ 8192
+                End If
+
+                Call MemCopy2(WRKデータ, 0, PRG2データ, PRG2サイズ, PRGサイズ)
+                PRG2サイズ = PRG2サイズ + PRGサイズ
+                If FROM_CHRサイズ <> 0 Then
+                    Address6000Data(位置 + 4) = CHR2サイズ \ 8192
+                    Call MemCopy2(CHRデータ, 0, CHR2データ, CHR2サイズ, CHRサイズ)
+                    CHR2サイズ = CHR2サイズ + CHRサイズ
+                Else
+                    Address6000Data(位置 + 4) = PRG2サイズ \ 8192
+                    Call MemCopy2(CHRデータ, 0, PRG2データ, PRG2サイズ, CHRサイズ)
+                    PRG2サイズ = PRG2サイズ + CHRサイズ
+                End If
+
+                Call マルチカートタイトル登録(カウント, 登録数)
+                登録数 = 登録数 + 1
+            End If
+        Next
+
+        ' マッパー別ルーチン(1KB)を C000_REC に登録し、その番号を各ソフトに記録
+        For i = 0 To 登録数 - 1
+            位置 = &HE00 + i * 8
+            Address6000Data(位置 + 7) = &HFF
+            ルーチン = R5マッパールーチン(Address6000Data(位置 + 5))
+            If ルーチン IsNot Nothing Then
+                Call MemCopy2(ルーチン, 0, C000_WRK, 0, 1024)
+                Call C000_LST_ADD(Address6000Data(位置 + 5))
+                戻り値 = Array.IndexOf(C000_MAP_LST, Address6000Data(位置 + 5))
+                If 戻り値 >= 0 And 戻り値 < 8 Then
+                    Address6000Data(位置 + 7) = 戻り値
+                End If
+            End If
+        Next
+
+        Call メニュー新方式メニュー登録()
+
+        If FROM_CHRサイズ = 0 Then
+            ＲＡＭタイプ = 1            'ＣＨＲはＰＲＧ側
+        Else
+            ＲＡＭタイプ = 0
+        End If
+        Address6000Data(1) = ＲＡＭタイプ
+        Address6000Data(2) = 登録数       '登録ソフト数
+        Call MemCopy2(MNU_COD_LST, 0, Address6000Data, &H800, &H100)
+        文字表 = System.Text.Encoding.GetEncoding(932).GetBytes(MNU_KNJ_LST)
+        Call MemCopy2(文字表, 0, Address6000Data, &H900, Math.Min(文字表.Length, &H200))
+
+        If ユーザ設定.背景色番号.Text = "" Then ユーザ設定.背景色番号.Text = "0C"
+        If ユーザ設定.文字色番号.Text = "" Then ユーザ設定.文字色番号.Text = "20"
+        Address6000Data(8172) = CByte("&H" & ユーザ設定.背景色番号.Text)
+        Address6000Data(8173) = CByte("&H" & ユーザ設定.文字色番号.Text)
+        Address6000Data(8174) = CByte("&H" & ユーザ設定.文字色番号.Text)
+        Address6000Data(8175) = CByte("&H" & ユーザ設定.文字色番号.Text)
+
+        If FROM_CHRサイズ <> 0 Then
+            Address6000Data(3) = FROM_CHRサイズ \ 8192 - 1     'メニュー画像のＣＨＲページ
+            Call MemCopy2(FieldDefinitions.メニュー, 0, CHR2データ, FROM_CHRサイズ - &H2000, &H2000)
+            CHR2サイズ = FROM_CHRサイズ
+        Else
+            Address6000Data(3) = 全ページ数 - 2                 'メニュー画像のＰＲＧページ
+            Call MemCopy2(FieldDefinitions.メニュー, 0, PRG2データ, FROM_PRGサイズ - &H4000, &H2000)
+        End If
+        If ＮＳＦモード = 1 Then
+            Call MemCopy2(NsfHeaderList, 0, PRG2データ, FROM_PRGサイズ - &H8000, 2048)
+        End If
+        Call MemCopy2(C000_REC, 0, PRG2データ, FROM_PRGサイズ - &H6000, &H2000)
+        Call MemCopy2(Address6000Data, 0, PRG2データ, FROM_PRGサイズ - &H2000, &H2000)
+
+        Call LIST_MSG("PRG割り当てページ数:" & (PRG2サイズ \ 8192))
+        Call LIST_MSG("CHR割り当てページ数:" & (CHR2サイズ \ 8192))
+
+        If マルチカート割当確認() <> 0 Then
+            Return 1
+        End If
+
+        If 書込区分 = 1 Then
+            Return 0
+        End If
+        If マルチカート書込確認() <> 0 Then
+            Return 1
+        End If
+
+        書込中止SW = 0
+        書込中SW = 1
+        プログレスＳＷ = 1
+        Call タイマー初期設定(書込予想時間算出())
+
+        'イレイズ（ＲＡＭ５＿Ｘ書込と同じ手順）
+        Call ＭＭＣ５初期設定()
+        Call ＲＯＭバンク切替(&H5114, &H80, 3)
+        If ＭＭＣ５イレイズ(3, &H5114, FROM_PRGサイズ) <> 0 Then
+            Return 1
+        End If
+        If FROM_CHRサイズ <> 0 Then
+            Call ＭＭＣ５初期設定()
+            If ＭＭＣ５イレイズ(12, &H5127, FROM_CHRサイズ) <> 0 Then
+                Return 1
+            End If
+        End If
+
+        'PRG は $5114 で $8000 に、CHR は $5127 で選んで 8KB 毎に書く（255 のままのページは飛ばす）
+        Call LIST_MSG("PRG-書込み開始  全書込回数:" & 全ページ数)
+        If ＭＭＣ５ページ書込(PRG2データ, 全ページ数, &H5114, 0, 3) <> 0 Then
+            Return 1
+        End If
+        Call LIST_MSG("PRG書込み完了")
+        If CHR2サイズ <> 0 Then
+            Call LIST_MSG("CHR-書込み開始  全書込回数:" & CHR2サイズ \ 8192)
+            If ＭＭＣ５ページ書込(CHR2データ, CHR2サイズ \ 8192, &H5127, &H80, 12) <> 0 Then
+                Return 1
+            End If
+            Call LIST_MSG("CHR書込み完了")
+        End If
+
+        '書き込みの確認
+        Call ＭＭＣ５初期設定()
+        信号線値 = 11
+        Call ＭＭＣ５ページ確認(PRG2データ, 全ページ数, &H5114, &H8000, "PRG")
+        If CHR2サイズ <> 0 Then
+            信号線値 = 13
+            Call ＭＭＣ５ページ確認(CHR2データ, CHR2サイズ \ 8192, &H5127, &H0, "CHR")
+        End If
+
+        Call ＲＯＭバンク切替(&H5113, 4, 3)         ' $6000 のＲＡＭ
+        Call マルチカートＲＡＭデータ書込()
+        Return 0
+    End Function
+
+    ' ＭＭＣ５のモードとバンクを初期値にする
+    Private Sub ＭＭＣ５初期設定()
+        Call ＲＯＭバンク切替(&H5100, 3, 3)
+        Call ＲＯＭバンク切替(&H5104, 3, 3)
+        Call ＲＯＭバンク切替(&H5204, 0, 3)
+        Call ＲＯＭバンク切替(&H5101, 0, 3)
+        Call ＲＯＭバンク切替(&H5114, 0, 3)
+        Call ＲＯＭバンク切替(&H5127, 0, 3)
+    End Sub
+
+    ' PRG(フラグ 3、$5114)・CHR(フラグ 12、$5127)のイレイズ。512KB を超えるものはバンク 255 を選んで下位も消す。中断は 1
+    Private Function ＭＭＣ５イレイズ(ByVal フラグ As Byte, ByVal レジスタ As Integer, ByVal サイズ As Integer) As Integer
+        If イレイズ書込(フラグ, 15, LIST1) <> 0 Then
+            Return 1
+        End If
+        If サイズ > 524288 Then
+            Call ＲＯＭバンク切替(レジスタ, 255, 3)
+            If イレイズ書込(フラグ, 15, LIST1) <> 0 Then
+                Return 1
+            End If
+        End If
+        Return 0
+    End Function
+
+    ' 8KB ページ毎に、レジスタでバンクを選んで書く。中断は 1
+    Private Function ＭＭＣ５ページ書込(ByVal データ() As Byte, ByVal ページ数 As Integer, ByVal レジスタ As Integer, ByVal バンク上位 As Integer, ByVal フラグ As Byte) As Integer
+        Dim i As Integer
+        Dim 回数 As Integer
+
+        For i = 0 To ページ数 - 1
+            If MemComp(データ, i * 8192, FFデータ, 0, 8192) <> 0 Then
+                Call ＲＯＭバンク切替(レジスタ, i Or バンク上位, 3)
+                Call アドレス設定(&H8000)
+                If カセット書込(データ, i * 8192, 8192, フラグ, 15) <> 0 Then
+                    Return 1
+                End If
+                回数 = 回数 + 1
+                If LIST_MSG(Hex(レジスタ) & "-書込回数 :" & 回数 & "/" & ページ数) <> 0 Then
+                    Return 1
+                End If
+            End If
+        Next
+        Return 0
+    End Function
+
+    ' 8KB ページ毎に読み返して比べる。違いは表示だけ
+    Private Sub ＭＭＣ５ページ確認(ByVal データ() As Byte, ByVal ページ数 As Integer, ByVal レジスタ As Integer, ByVal アドレス As Integer, ByVal 名前 As String)
+        Dim i As Integer
+
+        For i = 0 To ページ数 - 1
+            Call ＲＯＭバンク切替(レジスタ, i Or &H80, 3)
+            Call アドレス設定(アドレス)
+            Call データ読取(読取データ, 8192)
+            If MemComp(読取データ, 0, データ, i * 8192, 8192) <> 0 Then
+                Call LIST_MSG(名前 & " 書込内容と読取内容が一致しません " & Hex(i * 8192))
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' 内部マッパー番号（内部マッパー番号変換処理の値）の R5_MAPnn / R5_MA2nn ルーチン（ＥＸＲＡＭ $5C00 の 1KB）。
+    ''' マッパー４の別版は R5_MAP4 に英字を付けた名前、NSF(&amp;HFF) は R5_NSF。無ければ Nothing
+    ''' </summary>
+    Private Function R5マッパールーチン(ByVal 内部番号 As Integer) As Byte()
+        Dim 名前 As String
+
+        Select Case 内部番号
+            Case 0 : 名前 = "R5_MAP00"
+            Case 7 : 名前 = "r5_map7"
+            Case &HFF : 名前 = "R5_NSF"
+            Case &HC8 : 名前 = "R5_MAP4D"
+            Case &HC9 : 名前 = "R5_MAP4N"
+            Case &HCA : 名前 = "R5_MAP4R"
+            Case &HCB : 名前 = "R5_MAP4W"
+            Case &HE3, &HE6 : 名前 = "R5_MAP4S"
+            Case &HE4 : 名前 = "R5_MAP4X"
+            Case &HE5 : 名前 = "R5_MAP4Y"
+            Case &HE9 : 名前 = "R5_MAP4H"
+            Case &HEA : 名前 = "R5_MAP4T"
+            Case &HEB : 名前 = "R5_MAP4B"
+            Case Is >= 100 : 名前 = "R5_MA" & 内部番号
+            Case Else : 名前 = "R5_MAP" & 内部番号
+        End Select
+        Return My.Resources.ResourceManager.GetObject(名前, My.Resources.Culture)
+    End Function
+
+    ' マッパー別のプログラム変更チェック（バンク切替の書込を バンクアドレス変更Ｈ のページの呼出に変える）。0 で対応
+    Private Function マッパー別変更チェック() As Integer
+        Select Case マッパー番号
+            Case 2 : Return Mapper2.マッパー２_プログラム変更チェック()
+            Case 3 : Return Mapper3Data.CheckProgramChange()
+            Case 7 : Return Mapper7Integrity.CheckMapper7ProgramChange()
+            Case 10 : Return Mapper10Checksums.Mapper10CheckProgramChange()
+            Case 11 : Return Mapper11Checksums.Mapper11CheckProgramChange()
+            Case 21 : Return マッパー２１.マッパー２１_プログラム変更チェック()
+            Case 22 : Return マッパー２２.マッパー２２_プログラム変更チェック()
+            Case 23 : Return マッパー２３.VerifyProgramAndPatch()
+            Case 24 : Return マッパー２４.マッパー２４_プログラム変更チェック()
+            Case 25 : Return Mapper25Patcher.CheckAndApplyPatches()
+            Case 32 : Return マッパー３２.マッパー３２_プログラム変更チェック()
+            Case 66 : Return Mapper66Checks.CheckProgramChange()
+            Case 70 : Return Mapper70Integrity.CheckMapper70ProgramChange()
+            Case 73 : Return Mapper73Integrity.CheckMapper73ProgramChange()
+            Case 75 : Return Mapper75Integrity.CheckMapper75ProgramChange()
+            Case 76 : Return Mapper76Integrity.CheckMapper76ProgramChange()
+            Case 87 : Return Mapper87Checks.ProgramChangeCheck87()
+            Case 90 : Return Mapper90Patcher.CheckProgramChange()
+            Case 93 : Return マッパー９３.マッパー９３_プログラム変更チェック()
+            Case 94 : Return マッパー９４.マッパー９４_プログラム変更チェック()
+            Case 95 : Return マッパー９５.マッパー９５_プログラム変更チェック()
+            Case 96 : Return マッパー９６.マッパー９６_プログラム変更チェック()
+            Case 97 : Return マッパー９７.マッパー９７_プログラム変更チェック()
+            Case 101 : Return Mapper101Checksums.Mapper101CheckProgramChange()
+            Case 113 : Return Mapper113Checksums.Mapper113CheckProgramChange()
+            Case 118 : Return Mapper118Checksums.Mapper118CheckProgramChange()
+            Case 119 : Return Mapper119Checksums.Mapper119CheckProgramChange()
+            Case 180 : Return Mapper180.CheckProgramChange()
+            Case 184 : Return Mapper184.CheckProgramChange()
+            Case 185 : Return Mapper185.CheckProgramChange()
+            Case 187 : Return Mapper187Patches.CheckProgramChange()
+            Case 188 : Return マッパー１８８.マッパー１８８_プログラム変更チェック()
+        End Select
+        Return 0
     End Function
 
 End Class

@@ -638,4 +638,32 @@ Partial Public Class マルチカート選択
 
 
 #End Region
+    ''' <summary>
+    ''' ＮＳＦのバンク切替レジスタ $5FF8-$5FFF への書込（STA/STX/STY 絶対、STA 絶対,X / 絶対,Y）を、
+    ''' ris_ptr に置くプレーヤ(R5_NSF)の切替ルーチンの呼出(JSR)に書き換える。長さは変わらないので後の番地はそのまま。
+    ''' 飛び先は ris_ptr から３バイト毎の表の (命令の種類 × 8 ＋ レジスタ番号) 番目。書き換えた件数を返す。
+    ''' </summary>
+    Public Function nsf_cvt(ByVal NO As Integer, ByVal ロードアドレス As Integer, ByRef データ() As Byte, ByVal 長さ As Integer, ByVal INIT As Integer, ByVal PLAY As Integer, ByVal PAL_NTSC As Integer, ByVal ris_ptr As Integer) As Integer
+        Dim 命令() As Byte = {&H8D, &H8E, &H8C, &H9D, &H99}
+        Dim a As Integer
+        Dim 種類 As Integer
+        Dim 飛び先 As Integer
+        Dim 件数 As Integer
+
+        For a = 0 To 長さ - 3
+            種類 = Array.IndexOf(命令, データ(a))
+            If 種類 >= 0 And データ(a + 2) = &H5F And データ(a + 1) >= &HF8 Then
+                飛び先 = ris_ptr + (種類 * 8 + (データ(a + 1) - &HF8)) * 3
+                データ(a + 0) = &H20
+                データ(a + 1) = 飛び先 And &HFF
+                データ(a + 2) = (飛び先 >> 8) And &HFF
+                件数 += 1
+                a += 2
+            End If
+        Next
+
+        Call LIST_MSG(NO + 1 & "行目 NSF LOAD:" & Hex(ロードアドレス) & " INIT:" & Hex(INIT) & " PLAY:" & Hex(PLAY) &
+                      IIf(PAL_NTSC <> 0, " (PAL)", "") & " バンク切替変更件数: " & 件数)
+        Return 件数
+    End Function
 End Class

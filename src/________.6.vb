@@ -445,13 +445,13 @@ Partial Public Class マルチカート選択
     End Function
 
     ''' <summary>
-    ''' Has 9 slots, with &amp;HFF marking a free one. A mapper already listed, or a full list,
+    ''' Has 8 slots (the eight 1KB blocks of C000_REC), with &amp;HFF marking a free one. A mapper already listed, or a full list,
     ''' leaves everything unchanged. It always returns 0.
     ''' </summary>
     Private Function C000_LST_ADD(ByVal マッパー番号 As Integer) As Integer
         Dim i As Integer
 
-        For ブロック = 0 To 8
+        For ブロック = 0 To 7
             If C000_MAP_LST(ブロック) = マッパー番号 Then
                 Return 0 '追加済み
 
