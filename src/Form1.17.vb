@@ -741,7 +741,7 @@ Partial Public Class マルチカート選択
         Dim 登録数 As Integer
         Dim 位置 As Integer
         Dim 全ページ数 As Integer
-        Dim ＣＨＲ位置 As Integer
+        Dim ＰＲＧ側ＣＨＲ As Integer
         Dim ルーチン() As Byte
         Dim 文字表() As Byte
 
@@ -787,9 +787,9 @@ Partial Public Class マルチカート選択
                 Call XTM処理(選択ファイル名(カウント).Text, マッパー番号, カウント)
 
                 ' ＋０Ｍ はＣＨＲもＰＲＧ側に置くので、その分も含めて収まるかを詰める前に調べる
-                ＣＨＲ位置 = 0
-                If FROM_CHRサイズ = 0 Then ＣＨＲ位置 = CHRサイズ
-                If PRG2サイズ + PRGサイズ + ＣＨＲ位置 > 最大PRGページ数 * 8192 Or
+                ＰＲＧ側ＣＨＲ = 0
+                If FROM_CHRサイズ = 0 Then ＰＲＧ側ＣＨＲ = CHRサイズ
+                If PRG2サイズ + PRGサイズ + ＰＲＧ側ＣＨＲ > 最大PRGページ数 * 8192 Or
                    (FROM_CHRサイズ <> 0 And CHR2サイズ + CHRサイズ > FROM_CHRサイズ - 8192) Then
                     Call LIST_MSG("ＲＡＭのサイズを超えました")
                     Return 1
