@@ -175,7 +175,7 @@ Partial Public Class Form1
                         ElseIf ((CHRデータ(a + 0) = &H99) And (CHRデータ(a + 1) = &HFA)) Then
                             CHRデータ(a + 0) = &H20
                             CHRデータ(a + 1) = NSFRTN_REC(56)        'バンク切り替え用コマンド
-                            CHRデータ(a + 2) = NSFRTN_REC(153)
+                            CHRデータ(a + 2) = NSFRTN_REC(57)
                             If (NSF_MSG_DSP_SW = 1) Then MsgBox(Hex((a And &HF000) >> 12) & " " & Hex(a + NSF_LOD_ADR) & " STX 5FFA,Y")
                         ElseIf ((CHRデータ(a + 0) = &H8D) And (CHRデータ(a + 1) = &HF9)) Then
                             If (NSF_MSG_DSP_SW = 1) Then MsgBox(Hex((a And &HF000) >> 12) & " " & Hex(a + NSF_LOD_ADR) & " STA 5FF9")
