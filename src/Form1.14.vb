@@ -401,6 +401,14 @@ Partial Public Class Form1
         Return (0)
     End Function
 
+    'ディスクシステム（FROM_PRGサイズ - 56K のコピー）の隣の８Ｋに、ディスク用ルーチンを置く
+    Private Sub DISKSYS_MOD_RTN()
+        MemCopy2(FieldDefinitions.DISKSYS2, 0, WRKデータ, FROM_PRGサイズ - (1024 * 48), FieldDefinitions.DISKSYS2.Length)
+        MemCopy2(FieldDefinitions.DSK_FND_RTN, 0, WRKデータ, FROM_PRGサイズ - (1024 * 48) + 4096, FieldDefinitions.DSK_FND_RTN.Length)
+        MemCopy2(FieldDefinitions.DSK_FND_RTN2, 0, WRKデータ, FROM_PRGサイズ - (1024 * 48) + 5120, FieldDefinitions.DSK_FND_RTN2.Length)
+        MemCopy2(FieldDefinitions.DSK_SAV_RTN9, 0, WRKデータ, FROM_PRGサイズ - (1024 * 48) + 6144, FieldDefinitions.DSK_SAV_RTN9.Length)
+    End Sub
+
     Private Sub カセット読込ボタン_click(sender As Object, e As EventArgs)
         Dim tmp_data(511) As Byte
 

@@ -345,6 +345,51 @@ Partial Module Module1
     End Function
 
 
+    '---------------------------------------------------------------------------
+    '	ＦＤＳ（ディスク各面 65500 バイト）を面毎に 64K のＰＲＧへ変換
+    '	NESヘダー(4)＝面数、CHRデータ＝ディスクデータ、PRGデータ＝変換先
+    '---------------------------------------------------------------------------
+    Public Function FDS_TO_NES_CVT(ByRef NESヘダー() As Byte, ByRef CHRデータ() As Byte, ByRef PRGデータ() As Byte) As Integer
+        Dim i As Integer
+        Dim j As Integer
+        Dim PRG先 As Integer
+        Dim PRG入数 As Integer
+        Dim PRGパ末 As Integer
+        Dim st0 As Integer
+
+        For i = 0 To NESヘダー(4) - 1
+            PRG先 = i * &H10000
+            MemSet2(PRGデータ, PRG先, 0, 64)
+            MemCopy2(CHRデータ, (i * &HFFDC) + 15, PRGデータ, PRG先, 41)
+            MemCopy2(CHRデータ, (i * &HFFDC) + 57, PRGデータ, PRG先 + 63, 1)
+            PRGパ末 = PRGデータ(PRG先 + 63)
+            st0 = (i * &HFFDC) + 58
+            PRG先 = ((i * &H10000) + 58) + 6
+            For j = 0 To PRGパ末 - 1
+
+                If CHRデータ(st0 + 11) = &H55 And CHRデータ(st0 + 12) = &H45 Then
+                    CHRデータ(st0 + 11) = 0
+                    CHRデータ(st0 + 12) = &H60
+                    CHRデータ(st0 + 13) = 0
+                    CHRデータ(st0 + 14) = &H80
+                    MemCopy2(CHRデータ, (st0 + 17) + 6827, CHRデータ, st0 + 17, &H8000)
+                End If
+                MemCopy2(CHRデータ, st0, PRGデータ, PRG先, 16)
+
+                PRG入数 = PRGデータ(PRG先 + 13) + (PRGデータ(PRG先 + 14) * &H100)
+                st0 = st0 + 17
+                PRG先 = PRG先 + 16
+
+                MemCopy2(CHRデータ, st0, PRGデータ, PRG先, PRG入数)
+
+                st0 = st0 + PRG入数
+                PRG先 = PRG先 + PRG入数
+
+            Next j
+        Next i
+        Return 0
+    End Function
+
     Public Function CheckFds4032() As Integer
 
         Dim wi, wj, wk, wl As Integer

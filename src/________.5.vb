@@ -17,12 +17,9 @@ Partial Public Class マルチカート選択
         Dim 拡張子 As String
         Dim ファイル名 As String
         Dim tmp_bufB() As Byte
-        Dim PRG先 As Integer
         Dim PRG転送先 As Integer
         Dim PRG入数 As Integer
         Dim PRGマ数 As Integer
-        Dim PRGパ末 As Integer
-        Dim st0 As Integer
         Dim SP_len As Integer
         Dim cvt_len As Integer
         Dim tmp_sp As Integer
@@ -93,36 +90,7 @@ Partial Public Class マルチカート選択
             面数 = tmp_len \ 65500
             hdr_buf(4) = CByte(面数)
 
-            For i = 0 To 面数 - 1
-                PRG先 = i * &H10000
-                MemSet2(PRGデータ, PRG先, 0, 64)
-                MemCopy2(CHRデータ, (i * &HFFDC) + 15, PRGデータ, PRG先, 41)
-                MemCopy2(CHRデータ, (i * &HFFDC) + 57, PRGデータ, PRG先 + 63, 1)
-                PRGパ末 = PRGデータ(PRG先 + 63)
-                st0 = (i * &HFFDC) + 58
-                PRG先 = ((i * &H10000) + 58) + 6
-                For j = 0 To PRGパ末 - 1
-
-                    If CHRデータ(st0 + 11) = &H55 And CHRデータ(st0 + 12) = &H45 Then
-                        CHRデータ(st0 + 11) = 0
-                        CHRデータ(st0 + 12) = &H60
-                        CHRデータ(st0 + 13) = 0
-                        CHRデータ(st0 + 14) = &H80
-                        MemCopy2(CHRデータ, (st0 + 17) + 6827, CHRデータ, st0 + 17, &H8000)
-                    End If
-                    MemCopy2(CHRデータ, st0, PRGデータ, PRG先, 16)
-
-                    PRG入数 = PRGデータ(PRG先 + 13) + (PRGデータ(PRG先 + 14) * &H100)
-                    st0 = st0 + 17
-                    PRG先 = PRG先 + 16
-
-                    MemCopy2(CHRデータ, st0, PRGデータ, PRG先, PRG入数)
-
-                    st0 = st0 + PRG入数
-                    PRG先 = PRG先 + PRG入数
-
-                Next j
-            Next i
+            FDS_TO_NES_CVT(hdr_buf, CHRデータ, PRGデータ)
             マッパー番号 = 20
 
             PRGサイズ = 面数 * &H10000
