@@ -6,11 +6,6 @@ Public Class MainWindowFileTests
 
     '--- 補助 ---
 
-    '音の出ない機械では Mono の SoundPlayer が終わらないため、書込の終わりの音を ALSA の null 出力へ流す
-    Shared Sub New()
-        Environment.SetEnvironmentVariable("ALSA_CONFIG_PATH", 一時ファイル("null.asoundrc", System.Text.Encoding.ASCII.GetBytes("pcm.!default { type null }" & vbLf)))
-    End Sub
-
     Private Shared Function 開いている(Of T As Form)() As T
         Application.DoEvents()
         Return Application.OpenForms.OfType(Of T)().Last()

@@ -13,6 +13,11 @@ Public Module TestSupport
 
     Private WithEvents 監視 As Timer
 
+    '音の出ない機械では Mono の SoundPlayer が終わらないため、書込の終わりの音を ALSA の null 出力へ流す
+    Sub New()
+        Environment.SetEnvironmentVariable("ALSA_CONFIG_PATH", 一時ファイル("null.asoundrc", System.Text.Encoding.ASCII.GetBytes("pcm.!default { type null }" & vbLf)))
+    End Sub
+
     'My.Forms の既定インスタンス（プログラムの起動と同じ Form1）を開いて Load を終える
     Public Function メイン画面() As Form1
         Dim f As Form1 = RamCassetteWriter.My.MyProject.Forms.Form1
