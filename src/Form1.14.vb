@@ -267,7 +267,7 @@ Partial Public Class Form1
         SVX_TOP(4866) = start_bank 'データのバンク数
 
         ' Counts CHR banks beyond the first. A 32 KiB CHR gives (32768-8192)\8192 = 3.
-        SVX_TOP(4867) = (CHRサイズ - (1024 * 8)) \ (1024 * 8) 'CHRデータのバンク数
+        SVX_TOP(4867) = ((CHRサイズ - (1024 * 8)) \ (1024 * 8)) And &HFF 'CHRデータのバンク数
 
         ' Index of the last 8 KiB PRG bank, where the slot menu is placed.
         SVX_TOP(4868) = nes_hdr_prgsize - 1 'PRGのバンク数
@@ -400,6 +400,14 @@ Partial Public Class Form1
         End If
         Return (0)
     End Function
+
+    'ディスクシステム（FROM_PRGサイズ - 56K のコピー）の隣の８Ｋに、ディスク用ルーチンを置く
+    Private Sub DISKSYS_MOD_RTN()
+        MemCopy2(FieldDefinitions.DISKSYS2, 0, WRKデータ, FROM_PRGサイズ - (1024 * 48), FieldDefinitions.DISKSYS2.Length)
+        MemCopy2(FieldDefinitions.DSK_FND_RTN, 0, WRKデータ, FROM_PRGサイズ - (1024 * 48) + 4096, FieldDefinitions.DSK_FND_RTN.Length)
+        MemCopy2(FieldDefinitions.DSK_FND_RTN2, 0, WRKデータ, FROM_PRGサイズ - (1024 * 48) + 5120, FieldDefinitions.DSK_FND_RTN2.Length)
+        MemCopy2(FieldDefinitions.DSK_SAV_RTN9, 0, WRKデータ, FROM_PRGサイズ - (1024 * 48) + 6144, FieldDefinitions.DSK_SAV_RTN9.Length)
+    End Sub
 
     Private Sub カセット読込ボタン_click(sender As Object, e As EventArgs)
         Dim tmp_data(511) As Byte
