@@ -7,11 +7,6 @@ Public Class DeviceTests
     Private WithEvents ダイアログ係 As New Timer With {.Interval = 100}
     Private ReadOnly ダイアログの答え As New Queue(Of String)
 
-    Shared Sub New()
-        'この機械には音の出口が無い: Mono の SoundPlayer が止まらないので ALSA の既定を null にする
-        Environment.SetEnvironmentVariable("ALSA_CONFIG_PATH", 一時ファイル("asound.conf", System.Text.Encoding.ASCII.GetBytes("pcm.!default { type null }" & vbLf)))
-    End Sub
-
     'ファイルダイアログ（モーダル）にファイル名を打って既定のボタン（開く／保存）を押す
     Private Sub ダイアログ係_Tick(sender As Object, e As EventArgs) Handles ダイアログ係.Tick
         For Each d In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso x.GetType().Name = "DialogForm").ToArray()
