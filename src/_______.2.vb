@@ -557,6 +557,25 @@ Partial Public Class マルチカート選択
     End Function
 
     '
+    '  タイトルをメニューの文字コードに変換（バッファ(3)から１文字１バイト）
+    '
+    Public Function ファミコン文字変換(ByVal 文字列 As String, ByRef バッファ() As Byte, ByVal 行 As Integer) As Integer
+        Dim i As Integer
+
+        MemSet(バッファ, 0, バッファ.Length)
+        ' 漢字変換.TXT の漢字はよみに置き換え、メニューのフォントに合わせて全角にする
+        For i = 0 To 漢字変換データ件数 - 1
+            文字列 = Replace(文字列, 漢字変換_漢字データ(i), 漢字変換_よみデータ(i))
+        Next
+        文字列 = StrConv(文字列, VbStrConv.Wide)
+        For i = 1 To Len(文字列)
+            If i + 2 > UBound(バッファ) Then Exit For
+            バッファ(i + 2) = メニュー新方式文字検索(Mid(文字列, i, 1))
+        Next
+        Return 0
+    End Function
+
+    '
     '  メニューのイメージで登録
     '
     Public Function メニュー新方式メニュー登録() As Integer

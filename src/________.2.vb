@@ -4,6 +4,13 @@ Partial Public Class マルチカート選択
 
     Public Sub New()
         InitializeComponent()
+
+        ' The bitmap matches the PictureBox client area, and Canvas draws into that bitmap.
+        ' 既定インスタンス（SVX選択リスト等）は Load を通らずにメニュー登録を呼ぶので、ここで作る
+        PictureBox1.Image = New Bitmap(PictureBox1.ClientRectangle.Width,
+                                        PictureBox1.ClientRectangle.Height)
+
+        Canvas = Graphics.FromImage(PictureBox1.Image)
     End Sub
 
     'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。

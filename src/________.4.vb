@@ -254,6 +254,8 @@ Partial Public Class マルチカート選択
             End If
 
             選択ファイル名(i).ContextMenuStrip = ContextMenuStrip1
+            ' Mono は TextBox 既定の右クリックメニューを先に出すので外す（Windows では元々 Nothing）
+            選択ファイル名(i).ContextMenu = Nothing
 
             ' Both handlers are attached after ContextMenuStrip is assigned, so that assignment
             ' does not raise them. They run only if the menu is changed later.
@@ -396,13 +398,6 @@ Partial Public Class マルチカート選択
 
 
         初期設定完了2 = 1
-
-        ' The bitmap matches the PictureBox client area at load time, and Canvas draws into that
-        ' bitmap.
-        PictureBox1.Image = New Bitmap(PictureBox1.ClientRectangle.Width,
-                                        PictureBox1.ClientRectangle.Height)
-
-        Canvas = Graphics.FromImage(PictureBox1.Image)
 
         PictureBox1.BackColor = Color.White
 
@@ -640,6 +635,88 @@ Partial Public Class マルチカート選択
         End If
 
 
+    End Sub
+
+    '******************************************************
+    '   表示タイトル名の行操作（行番号は Name の末尾２桁）
+    '******************************************************
+    Private Sub 表示タイトル名_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
+        Dim 行 As Integer
+
+        行 = Integer.Parse(Mid(sender.name, sender.name.length - 1, 2))
+        ' Enter と↓で次の行、↑で前の行のタイトルへ移る
+        If (e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down) And 行 < 最大PRGページ数 - 1 Then
+            表示タイトル名(行 + 1).Focus()
+        ElseIf e.KeyCode = Keys.Up And 行 > 0 Then
+            表示タイトル名(行 - 1).Focus()
+        End If
+    End Sub
+
+    Private Sub 表示タイトル名_DragEnter(ByVal sender As Object, ByVal e As DragEventArgs)
+        ' ファイル以外の文字列はタイトルとして受ける（ファイルは選択ファイル名_DragEnter）
+        If e.Data.GetDataPresent(DataFormats.Text) Then
+            e.Effect = DragDropEffects.Copy
+        End If
+    End Sub
+
+    Private Sub 表示タイトル名_Dragdrop(ByVal sender As Object, ByVal e As DragEventArgs)
+        If e.Data.GetDataPresent(DataFormats.Text) Then
+            sender.Text = e.Data.GetData(DataFormats.Text)
+        End If
+    End Sub
+
+    Private Sub 表示タイトル名_Enter(ByVal sender As Object, ByVal e As EventArgs)
+        最終選択行 = Integer.Parse(Mid(sender.name, sender.name.length - 1, 2))
+    End Sub
+
+    Private Sub 表示タイトル名_Leave(ByVal sender As Object, ByVal e As EventArgs)
+        ' ↑↓ボタンを押すとここを通るので、離れた行を最終選択行とする
+        最終選択行 = Integer.Parse(Mid(sender.name, sender.name.length - 1, 2))
+    End Sub
+
+    '******************************************************
+    '   選択ファイル名の行操作（表示タイトル名にも付く）
+    '******************************************************
+    Private Sub 選択ファイル名_DragEnter(ByVal sender As Object, ByVal e As DragEventArgs)
+        If e.Data.GetDataPresent(DataFormats.FileDrop) Then
+            e.Effect = DragDropEffects.Copy
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The first dropped file is read into the row named by the sender, title included. A file the
+    ''' reader refuses leaves the row as it was, after the reader's own message.
+    ''' </summary>
+    Private Sub 選択ファイル名_Dragdrop(ByVal sender As Object, ByVal e As DragEventArgs)
+        Dim 行 As Integer
+        Dim ファイル名 As String
+
+        If e.Data.GetDataPresent(DataFormats.FileDrop) = False Then Exit Sub
+        行 = Integer.Parse(Mid(sender.name, sender.name.length - 1, 2))
+        ファイル名 = e.Data.GetData(DataFormats.FileDrop)(0)
+
+        If マルチカート_ファイル読込(ファイル名, 行, 1) = 0 Then
+            選択ファイル名(行).Text = ファイル名
+        End If
+        最終選択行 = 行
+        セグメント開始表示(0)
+    End Sub
+
+    Private Sub 選択ファイル名_Enter(ByVal sender As Object, ByVal e As EventArgs)
+        最終選択行 = Integer.Parse(Mid(sender.name, sender.name.length - 1, 2))
+    End Sub
+
+    Private Sub 選択ファイル名_Leave(ByVal sender As Object, ByVal e As EventArgs)
+        ' 手で書き換えた時は開始ページを表示し直す
+        If sender.Modified Then
+            sender.Modified = False
+            セグメント開始表示(0)
+        End If
+    End Sub
+
+    Private Sub 選択ファイル名_MouseClick(ByVal sender As Object, ByVal e As MouseEventArgs)
+        ' 既に入力中の行をクリックした時も、その行を↑↓の対象にする
+        最終選択行 = Integer.Parse(Mid(sender.name, sender.name.length - 1, 2))
     End Sub
 
     ''' <summary>
