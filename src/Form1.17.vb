@@ -87,6 +87,32 @@ Partial Public Class マルチカート選択
 
         Call マルチカート_コントロール有効設定()
     End Sub
+    '********************************************************
+    '   CRCSET.TXT 読込（１行に「フルファイル名,CRC(16進)」）
+    '   ファイルが無ければ CRCSET_CTR は 0 のまま
+    '********************************************************
+    Public Sub CRCSET_ファイル読取()
+        Dim sr As System.IO.StreamReader
+        Dim 読込データ As String
+        Dim pos As Integer
+
+        CRCSET_CTR = 0
+        If System.IO.File.Exists(実行フォルダ名 & "\CRCSET.TXT") = False Then
+            Exit Sub
+        End If
+        sr = New System.IO.StreamReader(実行フォルダ名 & "\CRCSET.TXT", System.Text.Encoding.Default)
+        Do While sr.Peek() >= 0 And CRCSET_CTR <= UBound(CRCSET_NAM)
+            読込データ = sr.ReadLine()
+            ' CRC は行の最後の区切りの後ろ（ファイル名に「,」があっても良い）
+            pos = InStrRev(読込データ, ",")
+            If pos = 0 Then pos = InStrRev(読込データ, "、")
+            If pos = 0 Then Continue Do
+            CRCSET_NAM(CRCSET_CTR) = Trim(Mid(読込データ, 1, pos - 1))
+            CRCSET_CRC(CRCSET_CTR) = Convert.ToInt32(Trim(Mid(読込データ, pos + 1)), 16)
+            CRCSET_CTR += 1
+        Loop
+        sr.Close()
+    End Sub
     ''' <summary>
     ''' Returns 0 on success and 1 on any abort. 書込区分 1 builds the image and returns before any
     ''' cassette access; 書込区分 0 needs the device opened.
@@ -680,6 +706,7 @@ Partial Public Class マルチカート選択
         End If
 
         Call マッパー番号_000_読取(読取データ, &H6000, &H2000, 1, 0, 3, 15, LIST1)
+        Call ＲＡＭ作成日時圧縮編集()                                  'ＲＡＭ作成日時を &H1FF0 に
         Call rom_ram_put_string(Address6000Data, &H6000, &H2000)       'ＲＡＭ書込み
         Call マッパー番号_000_読取(読取データ, &H6000, &H2000, 1, 0, 3, 15, LIST1)
 

@@ -21,7 +21,7 @@ Partial Public Class マルチカート選択
     ''' Builds a test image from a 16-byte header, 32 KB of program-side blocks, and 16 KB of font
     ''' tiles in four 4 KB pages.
     ''' </summary>
-    Private Sub Button2_Click(sender As Object, e As EventArgs)
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles フォント作成ボタン.Click
 #Region "出力データの作成"
         Dim ヘッダデータ() As Byte = {&H4E, &H45, &H53, &H1A, &H2, &H2, &H40 Or &H10, &H40, &H0, &H0, &H0, &H0, &H0, &H0, &H0, &H0}
         Dim プログラムデータ(&H6000 - 1) As Byte
@@ -700,6 +700,24 @@ Partial Public Class マルチカート選択
         ファイルstr.Close()
         LIST_MSG("読み取った電池バックアップデータを「" + バックアップファイル名 + "」に保存しました。")
 
+    End Sub
+
+    '******************************************************
+    '   ＲＡＭ作成日時表示（カセットの$6000データの &H1FF0 から）
+    '******************************************************
+    Public Sub ＲＡＭ作成日時表示処理()
+        Dim 作成日時(7) As Byte
+        Dim 日時表示 As String = ""
+
+        Call マッパー番号_000_読取(読取データ, &H6000, &H2000, 1, 0, 3, 15, LIST1)
+        If オープンＳＷ = 0 Then Exit Sub
+        Call MemCopy2(読取データ, &H1FF0, 作成日時, 0, 8)
+        Call ＲＡＭ作成日時表示編集(作成日時, 日時表示)
+        ＲＡＭ作成日時表示.Text = 日時表示
+    End Sub
+
+    Private Sub ＲＡＭ取得_Click(sender As Object, e As EventArgs) Handles ＲＡＭ取得.Click, ＲＡＭ作成日時表示.Click
+        Call ＲＡＭ作成日時表示処理()
     End Sub
 
     ''' <summary>

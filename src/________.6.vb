@@ -113,6 +113,14 @@ Partial Public Class マルチカート選択
 
     End Sub
 
+    Private Sub ユーザ設定ボタン_Click(ByVal sender As System.Object, _
+                                 ByVal e As System.EventArgs) Handles ユーザ設定ボタン.Click
+
+        ' ShowDialog で開いた画面は閉じても破棄されないので、既定インスタンスに色番号が残る
+        ユーザ設定.ShowDialog()
+
+    End Sub
+
 
     ''' <summary>
     ''' Builds a cheat patch routine from the .XTR file next to the game. Returns -1 when the file
