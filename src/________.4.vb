@@ -698,7 +698,6 @@ Partial Public Class マルチカート選択
         If マルチカート_ファイル読込(ファイル名, 行, 1) = 0 Then
             選択ファイル名(行).Text = ファイル名
         End If
-        最終選択行 = 行
         セグメント開始表示(0)
     End Sub
 

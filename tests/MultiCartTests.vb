@@ -155,6 +155,8 @@ Public Class MultiCartTests
             w.NESファイル作成.PerformClick()
             Assert.Equal("ＰＩＣ３２ＵＳＢ装置を使用出来ません", メッセージ.Last())
             Assert.False(File.Exists(出力))
+            'Ｎｉｎ１作成中のメッセージは MSG_LST に出る
+            Assert.Contains("PRG割り当てページ数:2", RamCassetteWriter.My.MyProject.Forms.MSG_LST.ListView1.Items.Cast(Of ListViewItem).Select(Function(x) x.Text))
 
             NES出力フラグ = 1
             w.NESファイル作成.PerformClick()
@@ -258,6 +260,7 @@ Public Class MultiCartTests
             Assert.Equal({"save0", "2"}, {w.表示タイトル名(0).Text, w.PRGページ数表示(0).Text})
         Finally
             File.Delete(保存)
+            RamCassetteWriter.My.MyProject.Forms.NIN1画面保存読込.Dispose()
             閉じる(w)
         End Try
     End Sub
@@ -306,7 +309,7 @@ Public Class MultiCartTests
             Assert.Same(設定, RamCassetteWriter.My.MyProject.Forms.ユーザ設定)
             Assert.Equal("30", 設定.文字色番号.Text)
         Finally
-            設定.文字色番号.Text = ""
+            設定.Dispose()
             閉じる(w)
         End Try
     End Sub
@@ -341,6 +344,7 @@ Public Class MultiCartTests
                                          d.完了ボタン.PerformClick()
                                      End Sub)
             RamCassetteWriter.My.MyProject.Forms.SVX選択リスト.ShowDialog()
+            RamCassetteWriter.My.MyProject.Forms.SVX選択リスト.Dispose()
             Assert.Equal({"1", "タイトル", "20240101" & vbNullChar, "12:34:56" & vbNullChar, "セーブ"}, 行)
             Assert.Equal(1, メイン画面().SelectedSvxFlags(0))
             '識別文字列「1234567890*SVX 選択メニュー*」は全角にして空きコードへ（空白は 0）
@@ -362,6 +366,7 @@ Public Class MultiCartTests
                                           d.完了ボタン.PerformClick()
                                       End Sub)
             RamCassetteWriter.My.MyProject.Forms.SVX選択リスト４.ShowDialog()
+            RamCassetteWriter.My.MyProject.Forms.SVX選択リスト４.Dispose()
             Assert.Equal({"1", "20240101" & vbNullChar, "12:34:56" & vbNullChar, "セーブ"}, 行)
             Assert.Equal(1, メイン画面().SelectedSvxFlags(0))
             'コメントは 1 段目、日付と時刻は 2 段目に
