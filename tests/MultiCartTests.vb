@@ -327,6 +327,7 @@ Public Class MultiCartTests
         'カセットのメニュー（$6000 データ）: 登録 0 のエントリとタイトル「タイトル」
         MNU_KNJ_LST = "　♥タイトル" & StrDup(250, "↑")
         For i = 0 To 255 : MNU_COD_LST(i) = i : Next
+        Array.Clear(NES_PRG, 0, NES_PRG.Length)
         NES_PRG(&HE00) = &H34 : NES_PRG(&HE01) = &H12
         MemCopy2({2, 3, 4, 5}, 0, NES_PRG, &H1003, 4)
         FROM_CHRサイズ = &H20000
