@@ -41,11 +41,11 @@ Public Class MultiCartTests
     End Function
 
     '次に開く型 T の画面（モーダル）が見えたら 操作 を行う
-    Private Sub 画面操作予約(Of T As Form)(操作 As Action(Of T))
+    Private Sub 画面操作予約(Of T As Form)(操作 As Action(Of T), Optional 題 As String = Nothing)
         Dim tm As New Timer With {.Interval = 50}
         AddHandler tm.Tick, Sub()
                                 For Each f In Application.OpenForms.OfType(Of T)().ToArray()
-                                    If f.Visible Then
+                                    If f.Visible AndAlso (題 Is Nothing OrElse f.Text = 題) Then
                                         tm.Stop()
                                         操作(f)
                                         Exit For
@@ -375,6 +375,92 @@ Public Class MultiCartTests
             Assert.Equal(MNU_KNJ_LST.IndexOf("２"), SVX_TOP(32 + 13))
         Finally
             SVX_HDL.Close()
+        End Try
+    End Sub
+
+    '書込装置（stubs の代用品）につないだ N in 1 画面
+    Private Function 装置付きＮｉｎ１画面() As マルチカート選択
+        Dim f = メイン画面()
+        If オープンＳＷ = 0 Then f.カメレオンＵＳＢ接続.PerformClick()
+        Assert.Equal(1, オープンＳＷ)
+        Return Ｎｉｎ１画面()
+    End Function
+
+    Private Sub 装置を外して閉じる(w As マルチカート選択)
+        閉じる(w)
+        メイン画面().カメレオンＵＳＢ切断.PerformClick()
+        Assert.Equal(0, オープンＳＷ)
+    End Sub
+
+    Private Function 一覧() As String()
+        Return RamCassetteWriter.My.MyProject.Forms.MSG_LST.ListView1.Items.Cast(Of ListViewItem).Select(Function(x) x.Text).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub Nin1書込はカセットに書いて照合し作成日時をRAMに入れる()
+        Dim w = 装置付きＮｉｎ１画面()
+        Try
+            ドロップ(w.選択ファイル名(0), ゲーム("wr0"))
+            ドロップ(w.選択ファイル名(1), ゲーム("wr1", 1))
+            w.ＲＡＭ作成日時表示.Text = ""
+            w.マルチカート書込.PerformClick()
+            Assert.Equal("ＲＡＭカセットの書き込みを開始しますか？", Left(メッセージ.Last(), 20))
+            Assert.Contains(一覧(), Function(x) x.StartsWith("●●● 書込が完了しました"))
+            Assert.DoesNotContain(一覧(), Function(x) x.Contains("一致しません"))
+            Assert.StartsWith(Format(Now, "yyyy/MM/dd"), w.ＲＡＭ作成日時表示.Text)
+        Finally
+            装置を外して閉じる(w)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub RAM取得はカセットのRAMの作成日時を出す()
+        Dim w = 装置付きＮｉｎ１画面()
+        Try
+            MemCopy2({&H20, &H24, &H1, &H2, &H3, &H4, &H5, 0}, 0, Address6000Data, &H1FF0, 8)
+            rom_ram_put_string(Address6000Data, &H6000, &H2000)
+            w.ＲＡＭ取得.PerformClick()
+            Assert.Equal("2024/01/02 03:04:05", w.ＲＡＭ作成日時表示.Text)
+        Finally
+            装置を外して閉じる(w)
+        End Try
+    End Sub
+
+    '行のファイル名欄で右クリックしたのと同じにする（メニューの元の欄と、行を決めるマウスの位置）
+    Private Sub 右クリック(w As マルチカート選択, 行 As Integer, 基準 As Integer)
+        GetType(ContextMenuStrip).GetMethod("SetSourceControl", 非公開).Invoke(w.ContextMenuStrip1, {w.選択ファイル名(行)})
+        Cursor.Position = w.PointToScreen(New Drawing.Point(400, 4 + 基準 * 比率Ｙサイズ \ 100 + 行 * 20 + 10))
+    End Sub
+
+    'InputBox に番号を入れて OK
+    Private Sub 番号入力(題 As String, 番号 As String)
+        画面操作予約(Of Form)(Sub(f)
+                                f.Controls.OfType(Of TextBox)().First().Text = 番号
+                                f.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+                            End Sub, 題)
+    End Sub
+
+    <Fact>
+    Public Sub BBUをRAMに書込みRAMからBBUを作る()
+        Dim w = 装置付きＮｉｎ１画面()
+        Dim g = ゲーム("bbu0")
+        Dim bbu = Left(g, g.Length - 3) & "BBU"
+        Dim 保存 = Enumerable.Range(0, &H2000).Select(Function(i) CByte(i * 3 And &HFF)).ToArray()
+        Try
+            File.WriteAllBytes(bbu, 保存)
+            ドロップ(w.選択ファイル名(0), g)
+            右クリック(w, 0, 160)
+            番号入力("ＲＡＭへ書き込む番号の選択", "7")
+            w.バックアップデータBBUをＲＡＭに書込ToolStripMenuItem.PerformClick()
+            Assert.Equal("ファイルの内容とカセットの内容が一致しました", メッセージ.Last())
+
+            File.Delete(bbu)
+            右クリック(w, 0, 180)
+            番号入力("ＲＡＭから取り出す番号の選択", "7")
+            w.ＲＡＭからＢＢＵの作成ToolStripMenuItem.PerformClick()
+            Assert.Equal(保存, File.ReadAllBytes(bbu))
+        Finally
+            装置を外して閉じる(w)
         End Try
     End Sub
 
