@@ -464,4 +464,23 @@ Public Class MultiCartTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub CRCSETはexeの横のファイルから名前とCRCを読み無ければ空()
+        Dim w = Ｎｉｎ１画面()
+        Dim 設定 = 実行フォルダ名 & "/CRCSET.TXT"
+        Try
+            File.WriteAllText(設定, "/tmp/a,b/game.nes,8000ABCD" & vbLf & "区切りの無い行" & vbLf)
+            w.CRCSET_ファイル読取()
+            Assert.Equal(1, CRCSET_CTR)
+            Assert.Equal("/tmp/a,b/game.nes", CRCSET_NAM(0))
+            Assert.Equal(&H8000ABCD, CRCSET_CRC(0))
+            File.Delete(設定)
+            w.CRCSET_ファイル読取()
+            Assert.Equal(0, CRCSET_CTR)
+        Finally
+            File.Delete(設定)
+            閉じる(w)
+        End Try
+    End Sub
+
 End Class
