@@ -21,6 +21,12 @@ Public Class MultiCartR5Tests
         Return f
     End Function
 
+    '書込装置（stubs の代用品）につなぐ
+    Private Sub 装置接続()
+        If オープンＳＷ = 0 Then メイン画面().カメレオンＵＳＢ接続.PerformClick()
+        Assert.Equal(1, オープンＳＷ)
+    End Sub
+
     Private Function 記録() As String
         Return String.Join(vbLf, LIST1.Items.Cast(Of ListViewItem)().Select(Function(x) x.Text))
     End Function
@@ -48,23 +54,30 @@ Public Class MultiCartR5Tests
     <Fact>
     Public Sub Ｎｉｎ１書込はマッパー５の各型で書込と確認を終える()
         Dim 種類一覧 = {"マッパー５【４Ｍ＋０Ｍ】", "マッパー５【４Ｍ＋４Ｍ】", "マッパー５【８Ｍ＋０Ｍ】", "マッパー５【８Ｍ＋４Ｍ】", "マッパー５【８Ｍ＋８Ｍ】"}
-        For Each 種類 In 種類一覧
-            Dim f = Ｎｉｎ１画面(種類, ゲーム(種類))
-            f.マルチカート書込.PerformClick()
-            Dim log = 記録()
-            f.Close()
-            Assert.True(log.Contains("書込が完了しました"), 種類 & vbLf & log)
-            Assert.DoesNotContain("一致しません", log)
-            Assert.Equal(3, CInt(Address6000Data(2)))
-        Next
+        装置接続()
+        Try
+            For Each 種類 In 種類一覧
+                Dim f = Ｎｉｎ１画面(種類, ゲーム(種類))
+                f.マルチカート書込.PerformClick()
+                Dim log = 記録()
+                f.Close()
+                Assert.True(log.Contains("書込が完了しました"), 種類 & vbLf & log)
+                Assert.DoesNotContain("一致しません", log)
+                Assert.Equal(3, CInt(Address6000Data(2)))
+            Next
+        Finally
+            メイン画面().カメレオンＵＳＢ切断.PerformClick()
+        End Try
     End Sub
 
     <Fact>
     Public Sub Ｎｉｎ１書込はＮＳＦも書ける()
+        装置接続()
         Dim f = Ｎｉｎ１画面("マッパー５【４Ｍ＋４Ｍ】", {一時ファイル("r5.nsf", ＮＳＦ())}, True)
         f.マルチカート書込.PerformClick()
         Dim log = 記録()
         f.Close()
+        メイン画面().カメレオンＵＳＢ切断.PerformClick()
         Assert.True(log.Contains("書込が完了しました"), log)
         Assert.DoesNotContain("一致しません", log)
         'STA $5FF8 はプレーヤの切替ルーチン（$5D70）の呼出になって 0 ページ目に詰められる
