@@ -76,6 +76,7 @@ Public Class MultiCartR5Tests
         Dim f = Ｎｉｎ１画面("マッパー５【４Ｍ＋４Ｍ】", {一時ファイル("r5.nsf", ＮＳＦ())}, True)
         f.マルチカート書込.PerformClick()
         Dim log = 記録()
+        f.NsfModeInput.Checked = False
         f.Close()
         メイン画面().カメレオンＵＳＢ切断.PerformClick()
         Assert.True(log.Contains("書込が完了しました"), log)
