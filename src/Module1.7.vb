@@ -390,6 +390,31 @@ Partial Module Module1
         Return 0
     End Function
 
+    '---------------------------------------------------------------------------
+    '	面毎 64K のＰＲＧ（FDS_TO_NES_CVT の形）をディスク１面 65500 バイトに戻す
+    '---------------------------------------------------------------------------
+    Public Sub NES_TO_FDS_CVT(ByRef PRGデータ() As Byte, ByVal PRG元 As Integer, ByRef FDSデータ() As Byte, ByVal FDS先 As Integer)
+        Dim ディスク見出し() As Byte = {1, 42, &H4E, &H49, &H4E, &H54, 69, 78, 68, &H4F, 45, &H48, &H56, 67, 42}
+        Dim j As Integer
+        Dim 長さ As Integer
+
+        MemSet2(FDSデータ, FDS先, 0, 65500)
+        MemCopy2(ディスク見出し, 0, FDSデータ, FDS先, 15)
+        MemCopy2(PRGデータ, PRG元, FDSデータ, FDS先 + 15, 41)
+        FDSデータ(FDS先 + 56) = 2
+        FDSデータ(FDS先 + 57) = PRGデータ(PRG元 + 63)
+        FDS先 = FDS先 + 58
+        PRG元 = PRG元 + 64
+        For j = 0 To FDSデータ(FDS先 - 1) - 1
+            長さ = PRGデータ(PRG元 + 13) + (PRGデータ(PRG元 + 14) * &H100)
+            MemCopy2(PRGデータ, PRG元, FDSデータ, FDS先, 16)
+            FDSデータ(FDS先 + 16) = 4
+            MemCopy2(PRGデータ, PRG元 + 16, FDSデータ, FDS先 + 17, 長さ)
+            PRG元 = PRG元 + 16 + 長さ
+            FDS先 = FDS先 + 17 + 長さ
+        Next j
+    End Sub
+
     Public Function CheckFds4032() As Integer
 
         Dim wi, wj, wk, wl As Integer

@@ -703,6 +703,113 @@ Partial Public Class マルチカート選択
     End Sub
 
     '******************************************************
+    '   ＲＡＭのディスク保存情報をＦＤＳ，ＮＥＳファイルに反映
+    '   （行のディスク各面 64K をカセットのＰＲＧから読み、.fds は面毎に戻し、.nes はＰＲＧに置く）
+    '******************************************************
+    Private Sub RAMのディスク保存情報をＦＤＳＮＥＳファイルに反映ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles RAMのディスク保存情報をＦＤＳＮＥＳファイルに反映ToolStripMenuItem.Click
+
+        Dim 読取リストオブジェクト As Integer
+        Dim tmpstr As String
+        Dim テンプ As Integer
+        Dim point_c As Point
+        Dim 登録番号値 As Integer
+        Dim 開始ページ As Integer
+        Dim 面数 As Integer
+        Dim 位置 As Integer
+        Dim i As Integer
+        Dim ディスク() As Byte
+        Dim ファイル() As Byte
+
+        If マルチカート作成中 = 0 Then
+            Exit Sub
+        End If
+
+        LIST_MSG("*** ＲＡＭのディスク保存情報をＦＤＳ，ＮＥＳファイルに反映 ***")
+
+        ' メニューの５番目の項目なので、右クリックした行から 200 下になる
+        point_c = Me.PointToClient(System.Windows.Forms.Cursor.Position)
+        テンプ = Panel2.AutoScrollPosition.Y
+        If テンプ < 0 Then
+            テンプ = テンプ * -1
+        End If
+        読取リストオブジェクト = (point_c.Y + テンプ - 4 - 200 * 比率Ｙサイズ \ 100) \ 20
+
+        tmpstr = 選択ファイル名(読取リストオブジェクト).Text
+
+        LIST_MSG("*** ファイル名:" + tmpstr)
+        If tmpstr = "" Then
+            Exit Sub
+        End If
+
+        ファイル = System.IO.File.ReadAllBytes(tmpstr)
+        If StrComp(System.IO.Path.GetExtension(tmpstr), ".fds", CompareMethod.Text) <> 0 And ((ファイル(7) And &HF0) Or (ファイル(6) >> 4)) <> 20 Then
+            MsgBox("「" + tmpstr + "」はディスクのファイルではありません")
+            Exit Sub
+        End If
+        ' ディスクの面は ＭＭＣ５ の 8K ページで置かれる（マルチカート書込実行_R5）
+        If マッパータイプ <> 5 Then
+            MsgBox("ディスクの反映はマッパー５のＲＡＭカセットだけです")
+            Exit Sub
+        End If
+
+        If オープンＳＷ = 0 Then
+            LIST1.Items.Add(New ListViewItem("ＰＩＣ３２ＵＳＢ装置を使用を終了出来ません"))
+            System.Media.SystemSounds.Beep.Play()
+            Exit Sub
+        End If
+
+        '' 登録番号は空でない行の順（マルチカート書込実行_R5 と同じ）
+        登録番号値 = 0
+        For i = 0 To 読取リストオブジェクト - 1
+            If 選択ファイル名(i).Text <> "" Then 登録番号値 += 1
+        Next
+
+        '' 最後のページの $6000 データから、その登録の開始ページとページ数
+        Call ＭＭＣ５初期設定()
+        信号線値 = 11
+        Call ＲＯＭバンク切替(&H5114, (FROM_PRGサイズ \ 8192 - 1) Or &H80, 3)
+        Call アドレス設定(&H8000)
+        Call データ読取(読取データ, 8192)
+        位置 = &HE00 + 登録番号値 * 8
+        開始ページ = 読取データ(位置 + 2)
+        面数 = 読取データ(位置 + 3) \ 8
+        If 登録番号値 >= 読取データ(2) Or 面数 = 0 Then
+            MsgBox("ＲＡＭカセットにこの行のディスクがありません")
+            Exit Sub
+        End If
+
+        ReDim ディスク(面数 * &H10000 - 1)
+        For i = 0 To 面数 * 8 - 1
+            Call ＲＯＭバンク切替(&H5114, (開始ページ + i) Or &H80, 3)
+            Call アドレス設定(&H8000)
+            Call データ読取(読取データ, 8192)
+            Call MemCopy2(読取データ, 0, ディスク, i * 8192, 8192)
+        Next
+
+        If MsgBox("「" + tmpstr + "」にＲＡＭのディスクの内容を反映しますか？", MsgBoxStyle.YesNo) = vbNo Then
+            Exit Sub
+        End If
+
+        If StrComp(System.IO.Path.GetExtension(tmpstr), ".fds", CompareMethod.Text) = 0 Then
+            ' ヘッダ（FDS 1A）付きならその後ろから面毎に 65500 バイト
+            位置 = 0
+            If MemComp(ファイル, 0, New Byte() {&H46, &H44, &H53, &H1A}, 0, 4) = 0 Then 位置 = 16
+            For i = 0 To 面数 - 1
+                Call NES_TO_FDS_CVT(ディスク, i * &H10000, ファイル, 位置 + i * 65500)
+            Next
+        Else
+            Call MemCopy2(ディスク, 0, ファイル, 16, 面数 * &H10000)
+        End If
+        System.IO.File.WriteAllBytes(tmpstr, ファイル)
+        LIST_MSG("ＲＡＭのディスクの内容を「" + tmpstr + "」に反映しました。")
+
+    End Sub
+
+    ' 行はコントロールが自分で描くので、パネルに描くものは無い
+    Private Sub Panel2_Paint(sender As Object, e As PaintEventArgs) Handles Panel2.Paint
+    End Sub
+
+    '******************************************************
     '   ＲＡＭ作成日時表示（カセットの$6000データの &H1FF0 から）
     '******************************************************
     Public Sub ＲＡＭ作成日時表示処理()

@@ -31,19 +31,6 @@ Public Class MainWindowFileTests
         Return f
     End Function
 
-    '１面の .fds（ヘッダ付き）: ディスク情報 1..55、ファイル１個（４バイト AA BB CC DD）
-    Private Shared Function FDSイメージ() As Byte()
-        Dim d(16 + 65500 - 1) As Byte
-        d(0) = &H46 : d(1) = &H44 : d(2) = &H53 : d(3) = &H1A : d(4) = 1
-        For i = 0 To 55
-            d(16 + i) = CByte(i)
-        Next
-        d(16 + 56) = 2 : d(16 + 57) = 1
-        d(16 + 58) = 3 : d(16 + 70) = &H60 : d(16 + 71) = 4
-        d(16 + 74) = 4 : d(16 + 75) = &HAA : d(16 + 76) = &HBB : d(16 + 77) = &HCC : d(16 + 78) = &HDD
-        Return d
-    End Function
-
     '--- 仕事毎のテスト ---
 
     <Fact>

@@ -74,15 +74,46 @@ Public Class MultiCartR5Tests
     Public Sub Ｎｉｎ１書込はＮＳＦも書ける()
         装置接続()
         Dim f = Ｎｉｎ１画面("マッパー５【４Ｍ＋４Ｍ】", {一時ファイル("r5.nsf", ＮＳＦ())}, True)
-        f.マルチカート書込.PerformClick()
-        Dim log = 記録()
-        f.NsfModeInput.Checked = False
-        f.Close()
-        メイン画面().カメレオンＵＳＢ切断.PerformClick()
+        Dim log As String
+        Try
+            f.マルチカート書込.PerformClick()
+            log = 記録()
+        Finally
+            f.NsfModeInput.Checked = False
+            f.Close()
+            メイン画面().カメレオンＵＳＢ切断.PerformClick()
+        End Try
         Assert.True(log.Contains("書込が完了しました"), log)
         Assert.DoesNotContain("一致しません", log)
         'STA $5FF8 はプレーヤの切替ルーチン（$5D70）の呼出になって 0 ページ目に詰められる
         Assert.Equal({&H20, &H70, &H5D}, {PRG2データ(&H10), PRG2データ(&H11), PRG2データ(&H12)}.Select(Function(b) CInt(b)))
+    End Sub
+
+    <Fact>
+    Public Sub ディスクの保存をRAMからFDSファイルに反映する()
+        Dim fds = 一時ファイル("r5_disk.fds", FDSイメージ())
+        装置接続()
+        Dim f = Ｎｉｎ１画面("マッパー５【４Ｍ＋０Ｍ】", {fds})
+        Try
+            f.マルチカート書込.PerformClick()
+            Assert.Contains("書込が完了しました", 記録())
+            'ゲームがディスクに保存したのと同じく、カセットの１本目（ページ 0）のファイルデータ($50)を変える
+            Dim 頁(8191) As Byte
+            MemCopy2(PRG2データ, 0, 頁, 0, 8192)
+            頁(&H50) = &H5A
+            ＲＯＭバンク切替(&H5114, 0, 3)
+            アドレス設定(&H8000)
+            カセット書込(頁, 0, 8192, 3, 15)
+
+            右クリック(f, 0, 200)
+            f.RAMのディスク保存情報をＦＤＳＮＥＳファイルに反映ToolStripMenuItem.PerformClick()
+            Dim 期待 = FDSイメージ()
+            期待(16 + 75) = &H5A
+            Assert.Equal(期待, File.ReadAllBytes(fds))
+        Finally
+            f.Close()
+            メイン画面().カメレオンＵＳＢ切断.PerformClick()
+        End Try
     End Sub
 
     <Fact>

@@ -9,10 +9,13 @@ Public Class MultiCartTests
     Private Function Ｎｉｎ１画面() As マルチカート選択
         Dim f = メイン画面()
         NES出力フラグ = 0
-        f.RAMカセット選択入力.Text = "マッパー１【２Ｍ＋１Ｍ】"
+        f.RAMカセット選択入力.SelectedItem = "マッパー１【２Ｍ＋１Ｍ】"
         f.マルチカート作成.PerformClick()
         Application.DoEvents()
         Dim w = マルチカート_HDL
+        '開かなかった時は、ボタンと種類と作成中の状態を出す
+        Assert.True(w IsNot Nothing AndAlso Not w.IsDisposed, String.Join(" / ", f.マルチカート作成.Enabled, f.マルチカート作成.CanSelect, f.Visible, f.Enabled,
+                    f.RAMカセット選択入力.SelectedIndex, f.RAMカセット選択入力.Text, マルチカート作成中, String.Join("|", メッセージ.Skip(メッセージ.Count - 2))))
         For i = 0 To 63
             w.選択ファイル名(i).Text = "" : w.表示タイトル名(i).Text = ""
             w.PRGページ数表示(i).Text = "" : w.CHRページ数表示(i).Text = ""
@@ -424,12 +427,6 @@ Public Class MultiCartTests
         Finally
             装置を外して閉じる(w)
         End Try
-    End Sub
-
-    '行のファイル名欄で右クリックしたのと同じにする（メニューの元の欄と、行を決めるマウスの位置）
-    Private Sub 右クリック(w As マルチカート選択, 行 As Integer, 基準 As Integer)
-        GetType(ContextMenuStrip).GetMethod("SetSourceControl", 非公開).Invoke(w.ContextMenuStrip1, {w.選択ファイル名(行)})
-        Cursor.Position = w.PointToScreen(New Drawing.Point(400, 4 + 基準 * 比率Ｙサイズ \ 100 + 行 * 20 + 10))
     End Sub
 
     'InputBox に番号を入れて OK

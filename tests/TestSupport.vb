@@ -61,6 +61,27 @@ Public Module TestSupport
         Return DialogResult.OK
     End Function
 
+    '１面の .fds（ヘッダ付き）: ディスク情報 1..55、ファイル１個（４バイト AA BB CC DD）
+    Public Function FDSイメージ() As Byte()
+        Dim d(16 + 65500 - 1) As Byte
+        d(0) = &H46 : d(1) = &H44 : d(2) = &H53 : d(3) = &H1A : d(4) = 1
+        For i = 0 To 55
+            d(16 + i) = CByte(i)
+        Next
+        d(16) = 1
+        System.Text.Encoding.ASCII.GetBytes("*NINTENDO-HVC*").CopyTo(d, 17)
+        d(16 + 56) = 2 : d(16 + 57) = 1
+        d(16 + 58) = 3 : d(16 + 70) = &H60 : d(16 + 71) = 4
+        d(16 + 74) = 4 : d(16 + 75) = &HAA : d(16 + 76) = &HBB : d(16 + 77) = &HCC : d(16 + 78) = &HDD
+        Return d
+    End Function
+
+    '行のファイル名欄で右クリックしたのと同じにする（メニューの元の欄と、行を決めるマウスの位置）
+    Public Sub 右クリック(w As マルチカート選択, 行 As Integer, 基準 As Integer)
+        GetType(ContextMenuStrip).GetMethod("SetSourceControl", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(w.ContextMenuStrip1, {w.選択ファイル名(行)})
+        Cursor.Position = w.PointToScreen(New Drawing.Point(400, 4 + 基準 * 比率Ｙサイズ \ 100 + 行 * 20 + 10))
+    End Sub
+
     '一時フォルダに書いたファイルのパス
     Public Function 一時ファイル(名前 As String, データ() As Byte) As String
         Dim d = Path.Combine(Path.GetTempPath(), "rcw_test")
