@@ -6,10 +6,14 @@ Public Class DeviceTests
 
     Private WithEvents ダイアログ係 As New Timer With {.Interval = 100}
     Private ReadOnly ダイアログの答え As New Queue(Of String)
+    Private ReadOnly 答えたダイアログ As New HashSet(Of Form)
 
-    'ファイルダイアログ（モーダル）にファイル名を打って既定のボタン（開く／保存）を押す
+    'ファイルダイアログ（モーダル）にファイル名を打って既定のボタン（開く／保存）を押す。
+    '押した後もしばらく見えているので、同じダイアログには一度だけ答える
     Private Sub ダイアログ係_Tick(sender As Object, e As EventArgs) Handles ダイアログ係.Tick
-        For Each d In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso x.GetType().Name = "DialogForm").ToArray()
+        For Each d In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso x.GetType().Name = "DialogForm" AndAlso Not 答えたダイアログ.Contains(x)).ToArray()
+            If ダイアログの答え.Count = 0 Then Exit Sub
+            答えたダイアログ.Add(d)
             d.Controls.OfType(Of ComboBox)().First(Function(c) c.Text.EndsWith(".bbu")).Text = ダイアログの答え.Dequeue()
             CType(d.AcceptButton, Button).PerformClick()
         Next
@@ -158,12 +162,15 @@ Public Class DeviceTests
         ダイアログの答え.Enqueue(出力)
         ダイアログ係.Start()
         メッセージ.Clear()
-        b.バックアップデータの書込.PerformClick()
-        Assert.Equal("ファイルの内容とカセットの内容が一致しました", メッセージ.Last())
-        b.バックアップデータ読取.PerformClick()
-        ダイアログ係.Stop()
+        Try
+            b.バックアップデータの書込.PerformClick()
+            Assert.Equal("ファイルの内容とカセットの内容が一致しました", メッセージ.Last())
+            b.バックアップデータ読取.PerformClick()
+        Finally
+            ダイアログ係.Stop()
+            b.Close()
+        End Try
         Assert.Equal(bbu, File.ReadAllBytes(出力))
-        b.Close()
     End Sub
 
     <Fact>

@@ -24,6 +24,8 @@ Public Module TestSupport
         If Not f.Visible Then
             f.Show()
         End If
+        'Mono は例外で抜けたモーダルループの間に無効にした画面を戻さない（前のテストの失敗が後のテストに残らないように）
+        f.Enabled = True
         Application.DoEvents()
         自動応答開始()
         Return f
