@@ -40,7 +40,7 @@ Public Module TestSupport
 
     Private Sub 監視_Tick(sender As Object, e As EventArgs) Handles 監視.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-            If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible AndAlso f.DialogResult = DialogResult.None Then
+            If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible Then
                 メッセージ.Add(本文(f))
                 f.DialogResult = If(応答.Count > 0, 応答.Dequeue(), 既定の答え(f))
             End If
