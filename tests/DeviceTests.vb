@@ -6,17 +6,11 @@ Public Class DeviceTests
 
     Private WithEvents ダイアログ係 As New Timer With {.Interval = 100}
     Private ReadOnly ダイアログの答え As New Queue(Of String)
-    Private ReadOnly 答えたダイアログ As New Dictionary(Of Form, String)
 
-    'ファイルダイアログ（モーダル）にファイル名を打って既定のボタン（開く／保存）を押す。
-    '閉じるまでは同じダイアログに同じ名前で押し直す（次のダイアログの答えを取らない）
+    'ファイルダイアログ（モーダル）にファイル名を打って既定のボタン（開く／保存）を押す
     Private Sub ダイアログ係_Tick(sender As Object, e As EventArgs) Handles ダイアログ係.Tick
         For Each d In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso x.GetType().Name = "DialogForm").ToArray()
-            If Not 答えたダイアログ.ContainsKey(d) Then
-                If ダイアログの答え.Count = 0 Then Exit Sub
-                答えたダイアログ(d) = ダイアログの答え.Dequeue()
-            End If
-            d.Controls.OfType(Of ComboBox)().First(Function(c) c.Text.EndsWith(".bbu")).Text = 答えたダイアログ(d)
+            d.Controls.OfType(Of ComboBox)().First(Function(c) c.Text.EndsWith(".bbu")).Text = ダイアログの答え.Dequeue()
             CType(d.AcceptButton, Button).PerformClick()
         Next
     End Sub
