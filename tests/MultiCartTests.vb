@@ -13,8 +13,8 @@ Public Class MultiCartTests
         f.マルチカート作成.PerformClick()
         Application.DoEvents()
         Dim w = マルチカート_HDL
-        '開かなかった時は、ボタンと種類と作成中の状態を出す
-        Assert.True(w IsNot Nothing AndAlso Not w.IsDisposed, String.Join(" / ", f.マルチカート作成.Enabled, f.マルチカート作成.CanSelect, f.Visible, f.Enabled,
+        '開かなかった時（Load が途中で止まった時も）は、ボタンと種類と作成中の状態を出す
+        Assert.True(w IsNot Nothing AndAlso Not w.IsDisposed AndAlso w.選択ファイル名 IsNot Nothing AndAlso w.選択ファイル名(0) IsNot Nothing, String.Join(" / ", f.マルチカート作成.Enabled, f.マルチカート作成.CanSelect, f.Visible, f.Enabled,
                     f.RAMカセット選択入力.SelectedIndex, f.RAMカセット選択入力.Text, マルチカート作成中, String.Join("|", メッセージ.Skip(メッセージ.Count - 2))))
         For i = 0 To 63
             w.選択ファイル名(i).Text = "" : w.表示タイトル名(i).Text = ""
