@@ -1004,14 +1004,19 @@ Partial Public Class マルチカート選択
         Return 0
     End Function
 
+    ' 8KB のページを レジスタ で選んで アドレス から 読取データ に読む
+    Private Sub ＭＭＣ５ページ読取(ByVal レジスタ As Integer, ByVal ページ As Integer, ByVal アドレス As Integer)
+        Call ＲＯＭバンク切替(レジスタ, ページ Or &H80, 3)
+        Call アドレス設定(アドレス)
+        Call データ読取(読取データ, 8192)
+    End Sub
+
     ' 8KB ページ毎に読み返して比べる。違いは表示だけ
     Private Sub ＭＭＣ５ページ確認(ByVal データ() As Byte, ByVal ページ数 As Integer, ByVal レジスタ As Integer, ByVal アドレス As Integer, ByVal 名前 As String)
         Dim i As Integer
 
         For i = 0 To ページ数 - 1
-            Call ＲＯＭバンク切替(レジスタ, i Or &H80, 3)
-            Call アドレス設定(アドレス)
-            Call データ読取(読取データ, 8192)
+            Call ＭＭＣ５ページ読取(レジスタ, i, アドレス)
             If MemComp(読取データ, 0, データ, i * 8192, 8192) <> 0 Then
                 Call LIST_MSG(名前 & " 書込内容と読取内容が一致しません " & Hex(i * 8192))
             End If

@@ -719,6 +719,7 @@ Partial Public Class マルチカート選択
         Dim i As Integer
         Dim ディスク() As Byte
         Dim ファイル() As Byte
+        Dim ＦＤＳ As Boolean
 
         If マルチカート作成中 = 0 Then
             Exit Sub
@@ -742,7 +743,8 @@ Partial Public Class マルチカート選択
         End If
 
         ファイル = System.IO.File.ReadAllBytes(tmpstr)
-        If StrComp(System.IO.Path.GetExtension(tmpstr), ".fds", CompareMethod.Text) <> 0 And ((ファイル(7) And &HF0) Or (ファイル(6) >> 4)) <> 20 Then
+        ＦＤＳ = StrComp(System.IO.Path.GetExtension(tmpstr), ".fds", CompareMethod.Text) = 0
+        If Not ＦＤＳ And ((ファイル(7) And &HF0) Or (ファイル(6) >> 4)) <> 20 Then
             MsgBox("「" + tmpstr + "」はディスクのファイルではありません")
             Exit Sub
         End If
@@ -767,9 +769,7 @@ Partial Public Class マルチカート選択
         '' 最後のページの $6000 データから、その登録の開始ページとページ数
         Call ＭＭＣ５初期設定()
         信号線値 = 11
-        Call ＲＯＭバンク切替(&H5114, (FROM_PRGサイズ \ 8192 - 1) Or &H80, 3)
-        Call アドレス設定(&H8000)
-        Call データ読取(読取データ, 8192)
+        Call ＭＭＣ５ページ読取(&H5114, FROM_PRGサイズ \ 8192 - 1, &H8000)
         位置 = &HE00 + 登録番号値 * 8
         開始ページ = 読取データ(位置 + 2)
         面数 = 読取データ(位置 + 3) \ 8
@@ -780,9 +780,7 @@ Partial Public Class マルチカート選択
 
         ReDim ディスク(面数 * &H10000 - 1)
         For i = 0 To 面数 * 8 - 1
-            Call ＲＯＭバンク切替(&H5114, (開始ページ + i) Or &H80, 3)
-            Call アドレス設定(&H8000)
-            Call データ読取(読取データ, 8192)
+            Call ＭＭＣ５ページ読取(&H5114, 開始ページ + i, &H8000)
             Call MemCopy2(読取データ, 0, ディスク, i * 8192, 8192)
         Next
 
@@ -790,7 +788,7 @@ Partial Public Class マルチカート選択
             Exit Sub
         End If
 
-        If StrComp(System.IO.Path.GetExtension(tmpstr), ".fds", CompareMethod.Text) = 0 Then
+        If ＦＤＳ Then
             ' ヘッダ（FDS 1A）付きならその後ろから面毎に 65500 バイト
             位置 = 0
             If MemComp(ファイル, 0, New Byte() {&H46, &H44, &H53, &H1A}, 0, 4) = 0 Then 位置 = 16
