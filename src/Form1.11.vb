@@ -73,10 +73,10 @@ Partial Public Class Form1
         '-------------------------------------------------------------------------------
         If SVXモード.Checked = True Then
             ret = SVXファイル読取_20(フルファイル名)
-            ' Or evaluates both sides. Exit Function here returns the Integer default 0.
+            ' Or evaluates both sides.
             If ret <> 0 Or オープンＳＷ <> 1 Then
                 '■■■ｴﾗｰ
-                Exit Function
+                Return 1
             End If
         ElseIf 拡張コントローラ使用ボタン.Checked = True Then '###if_2
             '-------------------------------------------------------------------------------

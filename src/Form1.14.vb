@@ -267,7 +267,7 @@ Partial Public Class Form1
         SVX_TOP(4866) = start_bank 'データのバンク数
 
         ' Counts CHR banks beyond the first. A 32 KiB CHR gives (32768-8192)\8192 = 3.
-        SVX_TOP(4867) = ((CHRサイズ - (1024 * 8)) \ (1024 * 8)) And &HFF 'CHRデータのバンク数
+        SVX_TOP(4867) = (CHRサイズ - (1024 * 8)) \ (1024 * 8) 'CHRデータのバンク数
 
         ' Index of the last 8 KiB PRG bank, where the slot menu is placed.
         SVX_TOP(4868) = nes_hdr_prgsize - 1 'PRGのバンク数

@@ -42,7 +42,7 @@ Partial Public Class Form1
             ret = Mapper66Checks.CheckProgramChange()
             If ret <> 0 Then
                 MsgBox("このファイルは対応していません")
-                GoTo ERR_END
+                Return 1
             End If
         End If
 

@@ -277,7 +277,7 @@ Partial Module Module1
         Dim dt(2) As Byte
 
         dt(0) = &H33
-        ' CByte throws OverflowException when 値 is outside 0 to 255.
+        ' Integer checks are removed, so CByte keeps the low 8 bits when 値 is outside 0 to 255.
         dt(1) = CByte(値)
         カメレオンコマンド書込(dt, 2)
 

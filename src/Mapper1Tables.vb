@@ -55,7 +55,7 @@ Partial Module Mapper1Tables
     Public ram_mod_001_1_32_22() As Integer
 
     ''' <summary>
-    ''' Integer elements are not limited to byte range. CByte throws OverflowException for any value
+    ''' Integer elements are not limited to byte range. CByte keeps only the low 8 bits of any value
     ''' below 0 or above 255, so values headed for a byte buffer must stay within 0 to 255.
     ''' </summary>
     Public ram_mod_001_11_001() As Integer

@@ -536,7 +536,7 @@ Partial Module Module1
             i = 1
         Else
             i = LIST_MSG(チップ & "のイレーズ書込みが完了しました")
-            i = LIST_MSG("")
+            i = i Or LIST_MSG("")
         End If
 
         ' The 7-second wait runs after both success and failure.

@@ -593,8 +593,9 @@ Partial Module Module1
             コピー内容 = コピー内容 & listview1.Items(コピー行).SubItems(0).Text & vbCrLf
         Next コピー行
         クリップボード = コピー内容
-        ' Clipboard.SetText throws on an empty string, which is what an empty list produces.
-        Clipboard.SetText(クリップボード)
+        ' Clipboard.SetText throws on an empty string, which is what an empty list produces, so
+        ' an empty list copies nothing.
+        If クリップボード <> "" Then Clipboard.SetText(クリップボード)
         ' The count includes the header and blank footer rows.
         MsgBox("クリップボードへの書込みが完了しました。　" & listview1.Items.Count & "件")
     End Sub

@@ -118,6 +118,8 @@ Partial Public Class マルチカート選択
                             If 初期設定完了2 = 1 Then
                                 MsgBox(NO + 1 & "行目のファイルのマッパー番号は「" & マッパー番号 & "」なので対応していません。" + vbCrLf + vbCrLf + "(ＲＡＭカセット設定はＣＨＲサイズがゼロです。")
                             End If
+                            戻り値 = 1
+                            GoTo マルチカート_ファイル読込_EXIT
                         End If
                     End If
                     If FROM_CHRサイズ <> 0 Then

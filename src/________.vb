@@ -58,10 +58,10 @@ Public Class バックアップ処理
             Next
 
             Dim ROMデータサイズPage As Integer
-            ' Selects the 8 KB page just below the top of the FROM. With FROM_PRGサイズ = &H80000
-            ' this is 64 - 3 = 61 (&H3D), or &HBD after bit 7 is set. The / here is floating
+            ' Selects the page that the backup write uses. With FROM_PRGサイズ = &H80000
+            ' this is 64 - 4 = 60 (&H3C), or &HBC after bit 7 is set. The / here is floating
             ' division, so the size should be a multiple of &H2000.
-            ROMデータサイズPage = (FROM_PRGサイズ / &H2000 - 3) Or &H80
+            ROMデータサイズPage = (FROM_PRGサイズ / &H2000 - 4) Or &H80
             '5114にセット
             ＲＯＭバンク切替(&H5114, ROMデータサイズPage, &H3)
             マッパー番号_000_読取(WRKデータ, &H8000, &H2000, &H1, 0, 3, 11, ListView1)
@@ -181,7 +181,7 @@ Public Class バックアップ処理
                     信号線値 = &HB
                     ＲＯＭバンク切替(&H5100, &H3, &H3)
                     Dim ROMデータサイズPage As Integer
-                    ' The write uses one page lower than the backup read. With &H80000 this gives
+                    ' The write uses the same page as the backup read. With &H80000 this gives
                     ' 64 - 4 = 60 (&H3C), or &HBC.
                     ROMデータサイズPage = (FROM_PRGサイズ / &H2000 - 4) Or &H80
                     '5114にセット

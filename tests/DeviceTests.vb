@@ -124,6 +124,20 @@ Public Class DeviceTests
     End Sub
 
     <Fact>
+    Public Sub 消去中の書込中止で書込が止まる()
+        Dim 押した = False
+        '消去の間は画面が止まり、押したボタンは消去の完了の表示で受け付けられる（係が毎回動くように少し待つ）
+        Dim l = 書込("マッパー１【２Ｍ＋０Ｍ】", NES(1, 2, 0),
+                   Sub(途中)
+                       Threading.Thread.Sleep(20)
+                       If 途中.Contains("PRGのイレーズ書込みが完了しました") And Not 押した Then メイン画面().書込中止.PerformClick() : 押した = True
+                   End Sub)
+        Assert.True(押した)
+        Assert.Contains("中断、又はエラーで終了しました", l)
+        Assert.DoesNotContain("全ての書込み完了", l)
+    End Sub
+
+    <Fact>
     Public Sub カセット読取のデータダンプ表示と保存()
         Dim イメージ = NES(1, 2, 0)
         書込("マッパー１【２Ｍ＋０Ｍ】", イメージ)
@@ -143,13 +157,17 @@ Public Class DeviceTests
         d.Close()
     End Sub
 
-    <Fact>
-    Public Sub バックアップ処理の書込と読取()
+    'マッパー１は $6000 の窓、マッパー５は FROM の終わりの方のページに書いて読む
+    <Theory>
+    <InlineData("マッパー１【２Ｍ＋０Ｍ】")>
+    <InlineData("マッパー５【４Ｍ＋０Ｍ】")>
+    Public Sub バックアップ処理の書込と読取(種類 As String)
         Dim f = メイン画面()
         If オープンＳＷ = 0 Then f.カメレオンＵＳＢ接続.PerformClick()
+        f.RAMカセット選択入力.SelectedItem = 種類
         f.カセットからバックアップデータの読取書込.PerformClick()
         Dim b = 開いた画面(Of バックアップ処理)()
-        b.RadioButton1.Checked = True
+        If 種類.StartsWith("マッパー５") Then b.RadioButton3.Checked = True Else b.RadioButton1.Checked = True
         Dim bbu(&H2000 - 1) As Byte
         For i = 0 To bbu.Length - 1 : bbu(i) = CByte((i * 13) And &HFF) : Next
         Dim 出力 = Path.Combine(Path.GetTempPath(), "rcw_test", "out.bbu")

@@ -128,6 +128,10 @@ Public Class MainWindowFileTests
         f.リストコピー1.PerformClick()
         Assert.Equal("一行目" & vbCrLf & "二行目" & vbCrLf, Clipboard.GetText())
         Assert.Equal("クリップボードへの書込みが完了しました。　2件", メッセージ.Last())
+        '空の一覧でも終わらずに戻る
+        f.ListView1.Items.Clear()
+        f.リストコピー1.PerformClick()
+        Assert.Equal("クリップボードへの書込みが完了しました。　0件", メッセージ.Last())
     End Sub
 
     <Fact>
@@ -167,16 +171,20 @@ Public Class MainWindowFileTests
         If ex IsNot Nothing Then Assert.NotEqual(2, ex.NativeErrorCode)
     End Sub
 
-    <Fact>
-    Public Sub マッパー２のプログラム変更表が無いと対応していないと出る()
-        Dim f = カセット("マッパー１【２Ｍ＋０Ｍ】")
-        読込(f, 一時ファイル("m2.nes", NESイメージ(2, 2, 0)))
+    'プログラム変更表の無いマッパー２・６６と、横に .SVX の無い .fds の SVX 書込は、エラーで終わる
+    <Theory>
+    <InlineData("マッパー１【２Ｍ＋０Ｍ】", 2, "このファイルは対応していません")>
+    <InlineData("マッパー１【２Ｍ＋１Ｍ】", 66, "このファイルは対応していません")>
+    <InlineData("マッパー５【８Ｍ＋０Ｍ】", 20, "m20.SVX」がありません")>
+    Public Sub 書込めないファイルはエラーで終わる(カセット名 As String, マッパー As Integer, 出る As String)
+        Dim f = カセット(カセット名)
+        読込(f, If(マッパー = 20, 一時ファイル("m20.fds", FDSイメージ()), 一時ファイル("m" & マッパー & ".nes", NESイメージ(マッパー, 2, If(マッパー = 2, 0, 1)))))
         メッセージ.Clear()
         f.ListView1.Items.Clear()
         f.SVXモード.Checked = True '装置が無くても書込の入口を通る
         f.WriteStartButton.PerformClick()
         f.SVXモード.Checked = False
-        Assert.Contains("このファイルは対応していません", メッセージ)
+        Assert.Contains(メッセージ, Function(m) m.EndsWith(出る))
         Assert.Contains("中断、又はエラーで終了しました", f.ListView1.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
     End Sub
 

@@ -6,10 +6,10 @@ Public Class MultiCartTests
 
     Private Shared ReadOnly 非公開 As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
 
-    Private Function Ｎｉｎ１画面() As マルチカート選択
+    Private Function Ｎｉｎ１画面(Optional 種類 As String = "マッパー１【２Ｍ＋１Ｍ】", Optional NES出力 As Integer = 0) As マルチカート選択
         Dim f = メイン画面()
-        NES出力フラグ = 0
-        f.RAMカセット選択入力.SelectedItem = "マッパー１【２Ｍ＋１Ｍ】"
+        NES出力フラグ = NES出力
+        f.RAMカセット選択入力.SelectedItem = 種類
         f.マルチカート作成.PerformClick()
         Application.DoEvents()
         Dim w = マルチカート_HDL
@@ -72,6 +72,18 @@ Public Class MultiCartTests
             ドロップ(w.選択ファイル名(13), 一時ファイル("memo.txt", {1, 2, 3}))
             Assert.Equal("拡張子はNESしか読めません", メッセージ.Last())
             Assert.Equal("", w.選択ファイル名(13).Text)
+        Finally
+            閉じる(w)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ＣＨＲの無い型は受けないマッパーの行を断る()
+        Dim w = Ｎｉｎ１画面("マッパー５【４Ｍ＋０Ｍ】")
+        Try
+            ドロップ(w.選択ファイル名(3), 一時ファイル("m3.nes", NESイメージ(3, 2, 1)))
+            Assert.StartsWith("4行目のファイルのマッパー番号は「3」なので対応していません。", メッセージ.Last())
+            Assert.Equal("", w.選択ファイル名(3).Text)
         Finally
             閉じる(w)
         End Try
@@ -175,6 +187,30 @@ Public Class MultiCartTests
             NES出力フラグ = 0
             閉じる(w)
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub フォント作成ボタンは表示テスト用のNESファイルを書く()
+        '元の E:\FSR と D:\画面８ は、MONO_IOMAP では作業フォルダの下の E: と D: になる
+        Dim FLD(&HFFF) As Byte
+        For i = 0 To FLD.Length - 1 : FLD(i) = CByte(i And &H7F) : Next
+        Directory.CreateDirectory("E:/FSR")
+        File.WriteAllBytes("E:/FSR/G8_MAP69.FLD", FLD)
+        Directory.CreateDirectory("D:/画面８")
+        File.Delete("D:/画面８/G8_MAP69.nes")
+        Dim w = Ｎｉｎ１画面(NES出力:=1)
+        Try
+            w.フォント作成ボタン.PerformClick()
+            Assert.Equal("NESファイルの出力が終わりました", メッセージ.Last())
+        Finally
+            NES出力フラグ = 0
+            閉じる(w)
+        End Try
+        Dim d = File.ReadAllBytes("D:/画面８/G8_MAP69.nes")
+        Assert.Equal(16 + &H8000 + &H4000, d.Length)
+        'アドレス変換テーブルは番号の下位８ビット（959 は &HBF）、FLD は 32K の最後の 4K
+        Assert.Equal(&HBF, CInt(d(16 + &H6000 + 959)))
+        Assert.Equal(FLD, d.Skip(16 + &H7000).Take(&H1000).ToArray())
     End Sub
 
     <Fact>
