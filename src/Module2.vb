@@ -161,7 +161,7 @@ Module Module2
                 Else
                     WRKデータ(j + 0) = CByte(32)
                     WRKデータ(j + 1) = bk1
-                    ' バンクアドレス変更Ｈ + bk2 must stay within 0-255, or CByte throws.
+                    ' バンクアドレス変更Ｈ + bk2 must stay within 0-255; a larger sum keeps only its low 8 bits.
                     WRKデータ(j + 2) = CByte(バンクアドレス変更Ｈ + bk2)
                     'マッパー依存処理（マッパー４）２０１７．１１．１１
                     If (マッパー番号 = 4) And (bk1 = 0) Then
