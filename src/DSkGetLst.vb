@@ -36,7 +36,7 @@ Public Class DSkGetLst
             Exit Sub
         End If
         結合ファイル名入力.Text = Trim(結合ファイル名入力.Text)
-        If 結合ファイル名入力.Text.Length < 4 OrElse Mid(結合ファイル名入力.Text, 結合ファイル名入力.Text.Length - 3) <> ".fds" Then
+        If 結合ファイル名入力.Text.Length < 4 OrElse LCase(Mid(結合ファイル名入力.Text, 結合ファイル名入力.Text.Length - 3)) <> ".fds" Then
             結合ファイル名入力.Text = 結合ファイル名入力.Text + ".fds"
         End If
 
@@ -56,7 +56,13 @@ Public Class DSkGetLst
             Exit Sub
         End If
 
+        If RAM_GET_CVT_SW = 0 Then
+            MemCopy2(読取データ, 0, mem, 0, 1048576)
+            RAM_GET_CVT_SW = 1
+        End If
+
         f_wtr = New FileStream(結合ファイル名入力.Text, FileMode.Create, FileAccess.Write)
+        Try
         ' Header byte 4 takes the checked count; at most 15 sides are listed, so it fits a byte.
         fds_h(4) = idx_ctr
         f_wtr.Write(fds_h, 0, 16)
@@ -64,7 +70,7 @@ Public Class DSkGetLst
             If ListView1.Items(sk).Checked Then
                 ' List item sk holds the 64 KiB bank group read from bank 8*(sk+1), so item 0
                 ' starts at offset 65536 and item 2 at 196608.
-                MemCopy2(読取データ, (sk + 1) * 65536, f_mem, 0, 65536)
+                MemCopy2(mem, (sk + 1) * 65536, f_mem, 0, 65536)
                 MemCopy2(f_mem, &H9000, f_mem, &H8000, &H7000)
                 ' Blanks bytes 64 to 65535 to 255 (64 + 65472 = 65536), so space past the rebuilt
                 ' data stays filled.
@@ -106,8 +112,10 @@ Public Class DSkGetLst
 
             End If
         Next
+        Finally
         f_wtr.Close()
         f_wtr.Dispose()
+        End Try
         MsgBox("「" + 結合ファイル名入力.Text + "」の書込みが完了しました")
     End Sub
 

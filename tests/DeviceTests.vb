@@ -217,6 +217,11 @@ Public Class DeviceTests
         期待.AddRange(イメージ.Skip(面 + &H1000).Take(16))
         期待.AddRange(Enumerable.Repeat(CByte(&HFF), &HFFDC - 期待.Count))
         Assert.Equal(期待.ToArray(), fds.Skip(16).ToArray())
+        '別の名前（大文字の拡張子）でもう一度結合しても同じ中身になる
+        g.結合ファイル名入力.Text = Path.Combine(Path.GetTempPath(), "rcw_test", "disk2.FDS")
+        g.結合実行ボタン.PerformClick()
+        Assert.EndsWith("disk2.FDS", g.結合ファイル名入力.Text)
+        Assert.Equal(fds, File.ReadAllBytes(g.結合ファイル名入力.Text))
         g.Close()
         d.Close()
     End Sub
