@@ -5,8 +5,8 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' Packs the selected SVX slots into free PRG banks, builds the menu bank, and optionally
-    ''' writes a new file. It returns -1 when the SVX file is missing or no slot is saved or
-    ''' selected, and 0 otherwise.
+    ''' writes a new file. It returns -1 when the SVX file is missing, no slot is saved or
+    ''' selected, or there is no room for a slot, and 0 otherwise.
     ''' </summary>
     Private Function SVXファイル読取(ファイル名 As String) As Integer
         Dim cmtrec As Byte() = New Byte(&H4000 - 1) {}
@@ -110,6 +110,8 @@ Partial Public Class Form1
 
         If svx_usd = 0 Then
             MsgBox("SVXでの保存は１件もありません")
+            svxhdl.Close()
+            svxhdl.Dispose()
             Return -1
         End If
 
@@ -159,6 +161,8 @@ Partial Public Class Form1
 
         If svx_usd = 0 Then
             MsgBox("SVXでの保存は１件もありません")
+            svxhdl.Close()
+            svxhdl.Dispose()
             Return -1
         End If
 
@@ -171,6 +175,12 @@ Partial Public Class Form1
             cmtreccnt = p - 6 - svx_usd * 2
         Else
             cmtreccnt = p - 6 - svx_usd * 3
+        End If
+        If cmtreccnt < 0 Then
+            MsgBox("SVXの為のPRG_ROMに空領域がありませんのでタイトル数を減らして下さい")
+            svxhdl.Close()
+            svxhdl.Dispose()
+            Return -1
         End If
 
         svx_usd = 0
@@ -261,7 +271,12 @@ Partial Public Class Form1
 
                 ' The bank counts as free only if all 8192 bytes are 0xFF.
                 i_x = SVX_FF_CHK(cmtreccnt + 0)
-                If i_x <> 0 Then MsgBox("SVXの為のPRG_ROMに空領域がありませんのでタイトル数を減らして下さい")
+                If i_x <> 0 Then
+                    MsgBox("SVXの為のPRG_ROMに空領域がありませんのでタイトル数を減らして下さい")
+                    svxhdl.Close()
+                    svxhdl.Dispose()
+                    Return -1
+                End If
                 ロードＦＬＤ("SVX_SUB", FieldDefinitions.SVX_SUB)
 
                 FieldDefinitions.SVX_SUB(4) = sub_sta Or &H80
@@ -274,6 +289,12 @@ Partial Public Class Form1
                 FieldDefinitions.SVX_SUB(31) = adrsnl
 
                 i_x = SVX_バックアップ空領域チェック()
+                If i_x < 0 Then
+                    MsgBox("SVXのバックアップに空領域がありません")
+                    svxhdl.Close()
+                    svxhdl.Dispose()
+                    Return -1
+                End If
                 SVX_MEM(&H10) = i_x And &HFF
                 ' The offset is stored little-endian and rebased into the 0x6000 area, e.g. i_x =
                 ' 0x1FC0 gives bytes C0 7F, read as 0x7FC0.
