@@ -145,7 +145,7 @@ Public Class SVX選択リスト４
             If ListView1.Items(f).Checked = True Then
                 Form1.SelectedSvxFlags(pt) = 1
             Else
-                MemSet2(SVX_TOP, f * &H40 + &H20, 0, &H20)
+                MemSet2(SVX_TOP, pt * &H40 + &H20, 0, &H20)
             End If
         Next
 
@@ -155,9 +155,11 @@ Public Class SVX選択リスト４
 
     Private Sub ListView1_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListView1.MouseClick
         Dim h As Integer
+        Dim s As Integer
         ' Any click closes the dialog, keeping the first selected slot's address for the caller.
         For Each Item As System.Windows.Forms.ListViewItem In ListView1.SelectedItems     ' MultiSelectプロパティを「True」にしている場合は複数選択可
-            h = SVX_HDR(Item.Index * &H18 + 0) + SVX_HDR(Item.Index * &H18 + 1) * &H100 + SVX_HDR(Item.Index * &H18 + 2) * &H10000
+            s = (CInt(Item.SubItems(0).Text) + 9) Mod 10
+            h = SVX_HDR(s * &H18 + 0) + SVX_HDR(s * &H18 + 1) * &H100 + SVX_HDR(s * &H18 + 2) * &H10000
             MsgBox(Hex(h))
 
             SVX選択リスト完了コード = h
