@@ -14,7 +14,7 @@ Public Class XTR編集
         If File.Exists(XTMファイル名) = False Then
             Exit Sub
         End If
-        sr = New StreamReader(XTMファイル名, System.Text.Encoding.Default)
+        sr = New StreamReader(XTMファイル名, Encoding.GetEncoding("shift_jis"))
         d = sr.ReadToEnd()
         TextBox1.Text = d
         sr.Close()
