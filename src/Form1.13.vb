@@ -6,7 +6,8 @@ Partial Public Class Form1
     Inherits Form
 
     ''' <summary>
-    ''' Returns -1 when there is no SVX file, no saved slot or no selection, and 0 otherwise.
+    ''' Returns -1 when there is no SVX file, no saved slot or no selection, or no room in the
+    ''' backup, and 0 otherwise.
     ''' </summary>
     Private Function SVXファイル読取４(ByVal ファイル名 As String) As Integer
         Dim IP0, IP1, IP2, VY, VP, VA, VX As Byte
@@ -114,6 +115,8 @@ Partial Public Class Form1
         Next 配列要素
         If ファイル識別 = 0 Then
             MsgBox("SVXでの保存は１件もありません")
+            SVXファイル.Close()
+            SVXファイル.Dispose()
             Return -1
         End If
 
@@ -171,6 +174,8 @@ Partial Public Class Form1
         Next 変数
         If ファイル識別 = 0 Then
             MsgBox("SVXでの保存は１件もありません")
+            SVXファイル.Close()
+            SVXファイル.Dispose()
             Return -1
         End If
 
@@ -321,6 +326,12 @@ Partial Public Class Form1
                 FieldDefinitions.SVX_SUB4(6) = IP2
 
                 SET_POS = SVX_バックアップ空領域チェック()
+                If SET_POS < 0 Then
+                    MsgBox("SVXのバックアップに空領域がありません")
+                    SVXファイル.Close()
+                    SVXファイル.Dispose()
+                    Return -1
+                End If
                 Debug.WriteLine(配列要素 + 1 & " BACK-POS:" & Hex(SET_POS + &H6000))
 
                 SVX_TOP(4 * 1024 + 16 * 38 + 配列要素 * 2 + 0) = SET_POS And &HFF
@@ -404,6 +415,7 @@ Partial Public Class Form1
             ヘッダ１６ = New Byte(15) {78, 69, 83, 26, 32, 0, 66, 0, 0, 0, 0, 0, 0, 0, 0, 0}
 
 
+            If CHRサイズ = 0 Then ヘッダ１６バイト = ヘッダ１６
             出力ファイル.Write(ヘッダ１６バイト, 0, 16)
             出力ファイル.Write(WRKデータ, 0, &H80000)
 
