@@ -106,6 +106,8 @@ Partial Public Class Form1
         Next
         If get_cnt = 0 Then
             MsgBox("SVXでの保存は１件もありません")
+            SVX_DATA_HDL.Close()
+            SVX_DATA_HDL.Dispose()
             Return (-1)
         End If
 
@@ -132,6 +134,8 @@ Partial Public Class Form1
         Next
         If get_cnt = 0 Then
             MsgBox("SVXでの保存は１件もありません")
+            SVX_DATA_HDL.Close()
+            SVX_DATA_HDL.Dispose()
             Return (-1)
         End If
 
@@ -192,7 +196,7 @@ Partial Public Class Form1
                 SVX_DATA_HDL.Seek(256, SeekOrigin.Current)
                 SVX_DATA_HDL.Read(tmp_data1, 0, 1024)
                 MemCopy2(tmp_data1, 0, SVX_MEM, 128, 16 * 2)
-                MemCopy2(SVX_MEM, 0, tmp_nmi_vct, get_bank_cnt * 8, 8)
+                MemCopy2(tmp_data1, 16 * 2, tmp_nmi_vct, get_bank_cnt * 8, 8)
 
                 Debug.WriteLine((get_bank_cnt + 1) & " 2000:" & Hex(SVX_MEM(128)))
                 SVX_DATA_HDL.Read(tmp_data1, 0, 512 * 3)
