@@ -197,9 +197,9 @@ Partial Public Class Form1
 		ReDim ReadBuffer(512 - 1)
 
 
+		WriteData = Nothing
 		書き込むファイル()
-		' Cancelling the dialog leaves WriteData as it was. This check only stops when no file has
-		' been loaded since the form opened; otherwise the previously loaded file is written.
+		' WriteData is cleared before the dialog, so cancelling the dialog stops here.
 		If WriteData Is Nothing Then Exit Sub
 
 		'-------------------------------------------
@@ -238,9 +238,9 @@ Partial Public Class Form1
 		'-------------------------------------------
 		カメレオン制御ポート設定(&HFF)
 
-		' Writes one byte per address from &HA000 upward for the whole file, with no cap at 512. A
-		' 600-byte file reaches &HA257.
-		For BANK1 = 0 To WriteData.Length - 1
+		' Writes one byte per address from &HA000 upward, at most 512 bytes, so the last address
+		' is &HA1FF.
+		For BANK1 = 0 To Math.Min(WriteData.Length, 512) - 1
 
 			'-------------------------------------------
 			'アドレス設定
@@ -785,6 +785,11 @@ Partial Public Class Form1
 		書き込むファイル()
 		If WriteData Is Nothing Then Exit Sub
 
+		If WriteData.Length < &H20000 Then
+			ListView1.Items.Add(New ListViewItem(New String() {"×ファイルサイズが不足しています。" + Hex(WriteData.Length)}))
+			ListView1.EnsureVisible(ListView1.Items.Count - 1)
+			Exit Sub
+		End If
 		ListView1.Items.Add(New ListViewItem(New String() {"書込みを開始しました"}))
 		ListView1.Items.Add(New ListViewItem(New String() {"イレーズ中・・・"}))
 		ListView1.EnsureVisible(ListView1.Items.Count - 1)
@@ -918,8 +923,8 @@ Partial Public Class Form1
 			ADR = &H800
 			PPP = &H0
 			' Polls the status up to ten times, one second apart. One block can wait about ten
-			' seconds, and all eight blocks about eighty. Only a success is logged; after ten
-			' misses the next block starts without a message.
+			' seconds, and all eight blocks about eighty. After ten misses the failure is logged
+			' and the write is abandoned.
 			For _dataOffset = 0 To 9
 
 				'--------------------------------------------------------------------------
@@ -1043,6 +1048,14 @@ Partial Public Class Form1
 			B(33) = &HC9
 
 			RES = カメレオンコマンド書込(B, 34)
+
+			If YES_NO = 0 Then
+				ListView1.Items.Add(New ListViewItem(New String() {"ブロックNo:" + Hex(data_cnt) + " ×イレーズに失敗しました。"}))
+				ListView1.EnsureVisible(ListView1.Items.Count - 1)
+				IO_SET = &HFF
+				カメレオン入出力ポート設定(IO_SET)
+				Exit Sub
+			End If
 
 		Next data_cnt
 
