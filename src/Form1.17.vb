@@ -62,6 +62,8 @@ Partial Public Class マルチカート選択
             処理結果 = InStr(カセットタイプ, "マッパー５", CompareMethod.Binary)
             If 処理結果 <> 0 Then
                 処理結果 = マルチカート書込実行_R5(0)
+            Else
+                処理結果 = 1
             End If
         End If
         PRG変更OKSW = 0
@@ -400,6 +402,7 @@ Partial Public Class マルチカート選択
                         End If
                     Next
 
+                    Call MemCopy2(TMPデータ, &H2000, Address6000Data, 0, &H2000)
                     Call MemCopy2(TMPデータ, 0, PRG2データ, &HF * &H4000, &H4000)
                     Call MemCopy2(TMPデータ, 0, PRG2データ, FROM_PRGサイズ - &H4000, &H4000)
 
