@@ -135,6 +135,12 @@ Partial Public Class Form1
         Else
             Return
         End If
+    End Sub
+
+
+    Private Sub Form1_DragDrop(sender As Object, e As DragEventArgs) Handles Me.DragDrop
+        ' The file is read only when it is actually dropped.
+        If Not e.Data.GetDataPresent(DataFormats.FileDrop) Then Return
 
         Dim FileName As String = ""
 
