@@ -93,16 +93,11 @@ Partial Public Class Form1
             マルチカート選択.Close()
         End If
     End Sub
-    Private Sub NesFileNameInput_DragDrop(sender As System.Object, e As System.Windows.Forms.DragEventArgs) Handles NES読込ファイル名入力.DragDrop
-    End Sub
     ''' <summary>
-    ''' The file is loaded as soon as it is dragged over the box, not on drop, because the DragDrop
-    ''' handler is empty.
+    ''' The file is loaded when it is dropped on the box, not while it is dragged over it.
     ''' </summary>
-    Private Sub NesFileNameInput_DragEnter(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles NES読込ファイル名入力.DragEnter
-        If e.Data.GetDataPresent(DataFormats.FileDrop) Then
-            e.Effect = DragDropEffects.Copy
-        End If
+    Private Sub NesFileNameInput_DragDrop(sender As System.Object, e As System.Windows.Forms.DragEventArgs) Handles NES読込ファイル名入力.DragDrop
+        If Not e.Data.GetDataPresent(DataFormats.FileDrop) Then Exit Sub
 
         Dim tFN As String = ""
 
@@ -114,6 +109,11 @@ Partial Public Class Form1
         Else
             NES読込ファイル名入力.Text = tFN
             ファイル読込()
+        End If
+    End Sub
+    Private Sub NesFileNameInput_DragEnter(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles NES読込ファイル名入力.DragEnter
+        If e.Data.GetDataPresent(DataFormats.FileDrop) Then
+            e.Effect = DragDropEffects.Copy
         End If
     End Sub
     ''' <summary>
@@ -320,15 +320,19 @@ Partial Public Class Form1
                 tmp03 = InStr(RAMカセット選択入力.Text, "＋０Ｍ")
                 If tmp03 <> 0 And CHRサイズ <> 0 And マッパー番号 <> 0 Then
                     MsgBox("このＲＡＭカセットタイプでは選択したタイトルは対応できません")
+                    PRGサイズ = 0
                     Return (1)
                 End If
                 If tmp03 = 0 And CHRサイズ = 0 Then
                     MsgBox("このＲＡＭカセットタイプでは選択したタイトルは対応できません")
+                    PRGサイズ = 0
                     Return (1)
                 End If
 
             End If
         Else
+            fs.Close()
+            fs.Dispose()
             Return (1)
         End If
 

@@ -226,4 +226,13 @@ Public Class DeviceTests
         d.Close()
     End Sub
 
+    '＋０Ｍ の型で読込を断られた CHR の有るタイトルは、書込開始を押しても書かない
+    <Fact>
+    Public Sub 断られたタイトルは書込開始でも書かない()
+        メッセージ.Clear()
+        Dim l = 書込("マッパー５【４Ｍ＋０Ｍ】", NES(5, 2, 1))
+        Assert.Contains("このＲＡＭカセットタイプでは選択したタイトルは対応できません", メッセージ)
+        Assert.DoesNotContain("全ての書込み完了", l)
+    End Sub
+
 End Class

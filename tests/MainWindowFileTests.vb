@@ -11,11 +11,13 @@ Public Class MainWindowFileTests
         Return Application.OpenForms.OfType(Of T)().Last()
     End Function
 
-    'ドラッグしたファイルを NES読込ファイル名入力 に重ねる（DragEnter を起こす）
+    'ドラッグしたファイルを NES読込ファイル名入力 に重ねて落とす（DragEnter と DragDrop を起こす）
     Private Shared Sub ドロップ(f As Form1, パス As String)
         Dim d As New DataObject(DataFormats.FileDrop, New String() {パス})
-        GetType(Control).GetMethod("OnDragEnter", BindingFlags.Instance Or BindingFlags.NonPublic) _
-            .Invoke(f.NES読込ファイル名入力, {New DragEventArgs(d, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None)})
+        For Each 起こす In {"OnDragEnter", "OnDragDrop"}
+            GetType(Control).GetMethod(起こす, BindingFlags.Instance Or BindingFlags.NonPublic) _
+                .Invoke(f.NES読込ファイル名入力, {New DragEventArgs(d, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None)})
+        Next
     End Sub
 
     Private Shared Function 読込(f As Form1, パス As String) As Form1
