@@ -334,6 +334,9 @@ END_PROC:
             End If
         End If
 NEXT1:
+        If PRGサイズ = &H4000 Then
+            Call MemCopy2(WRKデータ, 0, WRKデータ, &H4000, &H4000)
+        End If
         プログレスＳＷ = 1
         タイマー初期設定(書込予想時間算出())
         LIST_MSG("マッパー１ＲＡＭカセットにマッパー３を書き込みます。")
@@ -434,7 +437,7 @@ NEXT1:
             ＲＯＭマッパー１_バンク切替(&HC000 - 1, ptr, 3)
             アドレス設定(&H0)
             データ読取(読取データ, &H2000)
-            ret = MemComp(読取データ, 0, CHRデータ, prg_cnt, &H1000)
+            ret = MemComp(読取データ, 0, CHRデータ, prg_cnt, &H2000)
             If ret <> 0 Then
                 LIST_MSG("CHR 書込内容と読取内容が一致しません")
             End If
