@@ -41,6 +41,8 @@ Partial Public Class Form1
             Return 1
         End If
 mch1:
+        旧アドレス1 = PRGデータ(PRGサイズ - 4)
+        旧アドレス2 = PRGデータ(PRGサイズ - 3)
         ' A 16 KB program is mirrored into the upper half. Example: &H4000 bytes are copied to
         ' &H4000-&H7FFF and PRGサイズ becomes &H8000, which fills the four 8 KB banks written below.
         If (PRGサイズ = &H4000) Then
@@ -62,9 +64,6 @@ mch1:
         If (r <> 0) Then Return 1
 
         LIST_MSG("PRG-書込み開始  全回数:4")
-
-        旧アドレス1 = PRGデータ(PRGサイズ - 4)
-        旧アドレス2 = PRGデータ(PRGサイズ - 3)
 
         r = ＲＡＭ４_FFサーチ(WRKデータ)
 
@@ -253,6 +252,8 @@ mch1:
         旧アドレス1 = PRGデータ(PRGサイズ - 4)
         旧アドレス2 = PRGデータ(PRGサイズ - 3)
 
+        MemCopy(PRGデータ, WRKデータ, PRGサイズ)
+
         NMIオート = 0
 
         If (CHRサイズ < &H20000 And CHRサイズ > &H2000) Then
@@ -262,9 +263,9 @@ mch1:
             NMI読出アドレス = 文字列検索(PRGデータ, PRGサイズ, "A2,01,8E,00,A0", 5)
             NMI読出アドレス２ = 文字列検索(PRGデータ, PRGサイズ, "A2,00,8E,00,A0", 5)
 
-            ' The search returns 0 for a pattern that is not found. All four patterns must be
-            ' found.
-            If Not (NMIアドレス１ = 0 Or NMIアドレス２ = 0 Or NMI読出アドレス = 0 Or NMI読出アドレス２ = 0) Then
+            ' The search returns 0 for a pattern that is not found. The stub is added when any
+            ' pattern is missing.
+            If (NMIアドレス１ = 0 Or NMIアドレス２ = 0 Or NMI読出アドレス = 0 Or NMI読出アドレス２ = 0) Then
                 r = ＲＡＭ４_FFサーチ(WRKデータ)
                 If (r <> 0) Then
                     ' The reset vector is pointed at the stub built at r. Example: r = &H7F00
@@ -309,7 +310,7 @@ mch1:
             '//---------------------------------------------------------------------
 
 
-        Else
+        End If
 
             NMIオート = 0
 
@@ -319,15 +320,13 @@ mch1:
                 フルモード = 0
             End If
 
-            MemCopy(PRGデータ, WRKデータ, PRGサイズ)
-
             書込アドレス = 0
 
             If (フルモード = 1) Then
                 ' Full mode tiles the program across the whole flash. Example: PRG &H20000 in
                 ' &H80000 is copied to 0, &H20000, &H40000 and &H60000.
                 For i = 0 To FROM_PRGサイズ - PRGサイズ Step PRGサイズ
-                    MemCopy2(PRGデータ, 0, WRKデータ, i, PRGサイズ)
+                    MemCopy2(WRKデータ, 0, WRKデータ, i, PRGサイズ)
                 Next
             Else
                 ' The program's last 32 KB is copied to the end of the first 256 KB and to the end
@@ -413,8 +412,6 @@ mch1:
 
             ' With PrgSkip set, both the PRG write and its verify are skipped.
             If (PrgSkip <> 0) Then GoTo jp50
-
-        End If
 
 
         書込アドレス = 0
@@ -573,7 +570,7 @@ jp50:
                 End If
 
 
-                For BNK_NO = 0 To max_bnk_no * 2 - 2 Step 2
+                For BNK_NO = 0 To max_bnk_no * 8 - 2 Step 2
                     ＲＯＭバンク切替(&H8000, 0, 3)
                     ＲＯＭバンク切替(&H8001, BNK_NO, 3)
 
