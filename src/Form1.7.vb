@@ -395,7 +395,7 @@ Partial Public Class Form1
                         Exit Function
                     End If
                 End If
-            Else
+            ElseIf PrgSkip = 0 Then
                 信号線値 = 11
                 'PRG ROMイレイズの確認
                 ' 全ＲＯＭを読込み、FFになるまで読み直す
@@ -499,6 +499,9 @@ Partial Public Class Form1
                     If codes = 0 Then
                         waddr = waddr + 8192
                         tadr = tadr + 8192
+                        If waddr = CHRサイズ Then
+                            waddr = 0
+                        End If
                     Else
                         Call ＲＯＭバンク切替(20775, i, 3)
                         codes = カセット書込(CHRデータ, waddr, 8192, 12, 15)
@@ -566,7 +569,7 @@ Partial Public Class Form1
         If ChrSkip = 0 Then
             '=======================================================================
             '================  ＣＨＲの書込みの確認 ================================
-            If CHRサイズ <> 0 Then
+            If CHRサイズ <> 0 And FROM_CHRサイズ <> 0 Then
                 信号線値 = 13
                 Call ＲＯＭバンク切替(20736, 3, 3)
                 Call ＲＯＭバンク切替(20740, 3, 3)
