@@ -501,9 +501,8 @@ Partial Public Class Form1
             adr = 0
             ck = 0
             ' Eight passes fill banks 0-15. Each even bank takes the next 16 KB of the image, and
-            ' the odd bank after it always takes offset &H1C000, which is the last 16 KB only for
-            ' a 128 KB image. adr restarts at 0 on reaching PRGサイズ, so a 64 KB image is written
-            ' twice.
+            ' the odd bank after it always takes the last 16 KB of the image. adr restarts at 0 on
+            ' reaching PRGサイズ, so a 64 KB image is written twice.
             For i = 0 To 14 Step 2
 
                 'まず今の８７まで作成して書き込む
@@ -519,7 +518,7 @@ Partial Public Class Form1
                 ck = ck + 1
                 Ret = LIST_MSG("PRG-書込み回数 " & ck)
                 ＲＯＭマッパー１_バンク切替(&HFFFF, i + 1, &H3)
-                Ret = カセット書込(WRKデータ, &H1C000, &H4000, 10, 15)
+                Ret = カセット書込(WRKデータ, PRGサイズ - &H4000, &H4000, 10, 15)
                 If Ret <> 0 Then
                     Return 1
                 End If
@@ -553,7 +552,7 @@ Partial Public Class Form1
                 ck = ck + 1
                 Ret = LIST_MSG("PRG-書込み回数 " & ck)
                 ＲＯＭマッパー１_バンク切替(&HFFFF, (i + 1) And &HF, &H3)
-                Ret = カセット書込(WRKデータ, &H1C000, &H4000, 10, 15)
+                Ret = カセット書込(WRKデータ, PRGサイズ - &H4000, &H4000, 10, 15)
                 If Ret <> 0 Then
                     Return 1
                 End If
@@ -658,7 +657,7 @@ Partial Public Class Form1
                 アドレス設定(&H8000)
 
                 データ読取(読取データ, &H4000)
-                Ret = MemComp(読取データ, 0, WRKデータ, &H1C000, &H4000)
+                Ret = MemComp(読取データ, 0, WRKデータ, PRGサイズ - &H4000, &H4000)
 
                 If Ret <> 0 Then
                     LIST_MSG("PRG 書込内容と読取内容が一致しません " & i + 1)
@@ -699,7 +698,7 @@ Partial Public Class Form1
                 アドレス設定(&H8000)
 
                 データ読取(読取データ, &H4000)
-                Ret = MemComp(読取データ, 0, WRKデータ, &H1C000, &H4000)
+                Ret = MemComp(読取データ, 0, WRKデータ, PRGサイズ - &H4000, &H4000)
 
                 If Ret <> 0 Then
                     LIST_MSG("PRG 書込内容と読取内容が一致しません " & i + 1)

@@ -235,4 +235,21 @@ Public Class DeviceTests
         Assert.DoesNotContain("全ての書込み完了", l)
     End Sub
 
+    'マッパー２の 64KiB は、奇数バンク毎に最後の 16KiB（固定バンク）が入る
+    <Fact>
+    Public Sub マッパー２の奇数バンクには最後の16Kが入る()
+        書込("マッパー１【２Ｍ＋０Ｍ】", NES(2, 4, 0))
+        メイン画面().ＲＡＭカセット読取_PRG.PerformClick()
+        Dim d = 開いた画面(Of データダンプ)()
+        d.表示.PerformClick()
+        d.保存ファイル名入力.Text = Path.Combine(Path.GetTempPath(), "rcw_test", "m2.bin")
+        d.保存.PerformClick()
+        d.Close()
+        Dim 読取 = File.ReadAllBytes(Path.Combine(Path.GetTempPath(), "rcw_test", "m2.bin"))
+        Dim 最後 = 読取.Skip(6 * &H4000).Take(&H4000).ToArray()
+        For バンク = 1 To 15 Step 2
+            Assert.Equal(最後, 読取.Skip(バンク * &H4000).Take(&H4000).ToArray())
+        Next
+    End Sub
+
 End Class
