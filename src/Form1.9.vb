@@ -199,6 +199,14 @@ Partial Public Class Form1
                                                             書込可能マッパー表示２.Text = "0+2+その他組合せ"
                                                             マルチカート作成.Enabled = True
                                                         Else
+                                                            変数 = InStr(RAMカセット選択入力.Text, "マッパー５【４Ｍ＋８Ｍ】", CompareMethod.Binary)
+                                                            If 変数 <> 0 Then
+                                                                FROM_PRGサイズ = &H80000
+                                                                FROM_CHRサイズ = &H100000
+                                                                書込可能マッパー表示.Text = "・5(CHR-ROM)" & vbCr & "・Nin1"
+                                                                書込可能マッパー表示２.Text = "0+3+66+87+184の組合せ"
+                                                                マルチカート作成.Enabled = True
+                                                            End If
 
                                                         End If
                                                     End If
