@@ -12,6 +12,7 @@ Module Mapper101Checksums
         If (ret = 0) Then
             Return (0)
         End If
+        Return (ret)
 
 
     End Function
