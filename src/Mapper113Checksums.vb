@@ -19,18 +19,20 @@ Module Mapper113Checksums
         Dim ret As Integer
 
         ' All twelve tables go through the check in numeric order. A 0 result does not stop the
-        ' sequence.
-        ret = プログラム変更チェック(ram_mod_113_01)
-        ret = プログラム変更チェック(ram_mod_113_02)
-        ret = プログラム変更チェック(ram_mod_113_03)
-        ret = プログラム変更チェック(ram_mod_113_04)
-        ret = プログラム変更チェック(ram_mod_113_05)
-        ret = プログラム変更チェック(ram_mod_113_06)
-        ret = プログラム変更チェック(ram_mod_113_07)
-        ret = プログラム変更チェック(ram_mod_113_08)
-        ret = プログラム変更チェック(ram_mod_113_09)
-        ret = プログラム変更チェック(ram_mod_113_10)
-        ret = プログラム変更チェック(ram_mod_113_11)
-        ret = プログラム変更チェック(ram_mod_113_12)
+        ' sequence, and the result is 0 when any table matched.
+        ret = 1
+        ret = ret And プログラム変更チェック(ram_mod_113_01)
+        ret = ret And プログラム変更チェック(ram_mod_113_02)
+        ret = ret And プログラム変更チェック(ram_mod_113_03)
+        ret = ret And プログラム変更チェック(ram_mod_113_04)
+        ret = ret And プログラム変更チェック(ram_mod_113_05)
+        ret = ret And プログラム変更チェック(ram_mod_113_06)
+        ret = ret And プログラム変更チェック(ram_mod_113_07)
+        ret = ret And プログラム変更チェック(ram_mod_113_08)
+        ret = ret And プログラム変更チェック(ram_mod_113_09)
+        ret = ret And プログラム変更チェック(ram_mod_113_10)
+        ret = ret And プログラム変更チェック(ram_mod_113_11)
+        ret = ret And プログラム変更チェック(ram_mod_113_12)
+        Return ret
     End Function
 End Module
