@@ -9,5 +9,7 @@ Module Mapper118Checksums
         Dim ret As Integer
 
         ret = プログラム変更チェック(ram_mod_118_01)
+        If ret <> 0 Then ret = プログラム変更チェック(ram_mod_118_02)
+        Return ret
     End Function
 End Module
