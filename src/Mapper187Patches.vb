@@ -937,7 +937,7 @@ Module Mapper187Patches
             WRKデータ(address + 67) = 37
             WRKデータ(address + 68) = 81
             WRKデータ(address + 69) = 208
-            WRKデータ(address + 70) = 191
+            WRKデータ(address + 70) = 197
             WRKデータ(address + 71) = 169
             WRKデータ(address + 72) = 154
             WRKデータ(address + 73) = 74
