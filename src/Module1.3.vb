@@ -10,7 +10,6 @@ Partial Module Module1
             System.Media.SystemSounds.Beep.Play()
             Exit Function
         End If
-        MsgBox("GPFW_WPIP")
         ' Data goes to pipe &H1, while カメレオンコマンド書込 sends commands on &H0.
         i = DLL_USB_BULK_WRITE(CUSB_HANDLE, &H1, buf, len)
         カメレオンデータ書込 = i
