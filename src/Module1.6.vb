@@ -14,6 +14,7 @@ Partial Module Module1
         Dim chkdat As String
         Dim midsiz As Integer
         Dim prgfnam, bufstr As String
+        Dim 行番号 As Integer = 0
 
         ' If the file is absent the function exits and メニューコード_データ件数 keeps its previous value.
         prgfnam = 実行フォルダ名 & "\メニュー.COD"
@@ -27,6 +28,7 @@ Partial Module Module1
         LIST_MSG(prgfnam & "「メニュー.COD」ファイルを読込ます")
         Do While sr.Peek() >= 0
             readStr = sr.ReadLine()
+            行番号 += 1
             chkdat = readStr
             ' Either an ASCII comma or the full-width "、" separates name from code; lines with
             ' neither are skipped.
@@ -49,7 +51,7 @@ Partial Module Module1
                 End If
             Catch eObj As Exception
                 ' A non-hex code shows this message and the row is not counted.
-                MsgBox("メニュー.COD の" & メニューコード_データ件数 + 1 & "行目のレコードのコードが１６進ではありません")
+                MsgBox("メニュー.COD の" & 行番号 & "行目のレコードのコードが１６進ではありません")
             End Try
         Loop
         sr.Close()
@@ -172,7 +174,7 @@ Partial Module Module1
         ｉ = 0
         nop_ctr = 0
         アドレス_2 = 0
-        For ＰＣ = 0 To PRGサイズ - 1
+        For ＰＣ = 0 To PRGサイズ - 3
             If wrkデータ(ＰＣ) = &HAD And wrkデータ(ＰＣ + 1) = 22 And wrkデータ(ＰＣ + 2) = GPFW_READ Then
                 wrkデータ(ＰＣ) = GPFW_GET
                 wrkデータ(ＰＣ + 1) = CByte(アドレス And 255)
@@ -284,6 +286,7 @@ Partial Module Module1
         Dim chkdat As String
         Dim bank_adr_cnv As Integer
         sr = New System.IO.StreamReader(adr_fnam, System.Text.Encoding.Default)
+        Try
         chkdat = String.Empty
 
         Do While sr.Peek() >= 0
@@ -308,6 +311,7 @@ Partial Module Module1
             readStr = Trim(readStr)
             Dim ary() As String = Split(readStr, ",", -1, CompareMethod.Text)
             For bank_adr_cnv = 0 To ary.Length - 1
+                If Trim(ary(bank_adr_cnv)) = "" Then Continue For
                 ' Each comma-separated field is a hexadecimal file offset; a non-hex field raises
                 ' an exception, as no handler surrounds this. mod_adr_lst must already hold room
                 ' for every field.
@@ -315,7 +319,9 @@ Partial Module Module1
                 mod_adr_lst_ctr += 1
             Next
         Loop
+        Finally
         sr.Close()
+        End Try
         If mod_adr_lst_ctr = 0 Then
             Return 0
         End If
@@ -350,6 +356,7 @@ Partial Module Module1
                 WRKデータ(mod_adr_lst(ｉ) + 0) = GPFW_GET
                 WRKデータ(mod_adr_lst(ｉ) + 1) = GPFW_SET
                 WRKデータ(mod_adr_lst(ｉ) + 2) = バンクアドレス変更Ｈ
+                non_finded += 1
             End If
             If WRKデータ(mod_adr_lst(ｉ)) = &H8C Then
                 WRKデータ(mod_adr_lst(ｉ) + 0) = GPFW_GET
@@ -529,7 +536,7 @@ Partial Module Module1
         ' Warns when the jump target is fewer than wrk.Length - 1 bytes past adr, e.g. adr &H8000
         ' and target &H8005 are 8 bytes short; the bytes are still written.
         If jmp_adr <> 0 And (jmp_adr - (adr And 65535)) < wrk.Length - 1 Then
-            MsgBox("map1_prg_jmp_modでJMPアドレスが無効です \n 行No:" & NIN1_EXE_NO + 1 & " ADR:" & Hex(adr) & " JMP_ADR:" & Hex(jmp_adr) & "不足バイト:" & wrk.Length - 1 - (jmp_adr - (adr And 65535)))
+            MsgBox("map1_prg_jmp_modでJMPアドレスが無効です " & vbCrLf & " 行No:" & NIN1_EXE_NO + 1 & " ADR:" & Hex(adr) & " JMP_ADR:" & Hex(jmp_adr) & "不足バイト:" & wrk.Length - 1 - (jmp_adr - (adr And 65535)))
         End If
         If jmp_adr = 0 Then
             wrk(IndexA) = &HA9
