@@ -491,8 +491,9 @@ Partial Module Module1
                 WRKデータ(wi + 2) = GPFW_BUS
                 ReDim ws(5)
                 ws(0) = "*4025 h/V $"
-                ' Logs the two bytes before the match and the match offset, in unpadded hex.
-                ws(1) = Hex(WRKデータ(wi - 2))
+                ' Logs the two bytes before the match and the match offset, in unpadded hex. A byte
+                ' that would lie before offset 0 is logged as an empty string.
+                ws(1) = If(wi >= 2, Hex(WRKデータ(wi - 2)), "")
                 ws(2) = ",$"
                 ws(3) = Hex(WRKデータ(wi - 1))
                 ws(4) = ",$"
