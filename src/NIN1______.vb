@@ -188,7 +188,7 @@ Public Class NIN1画面保存読込
         Dim i As Integer
         Dim コード As Integer
         Dim 書込内容 As String
-        Dim テキストＲＷ As StreamWriter
+        Dim テキストＲＷ As StreamWriter = Nothing
 
         If Nin1画面名称表示.Text = "" Then
             MsgBox("NIN1画面名称表示に名前を入れて下さい")
@@ -246,6 +246,12 @@ Public Class NIN1画面保存読込
         Catch ex As Exception
             Console.WriteLine("ファイルに書込めません:")
             Console.WriteLine(ex.Message)
+            MsgBox("ファイルに書込めません:" + vbCrLf + ex.Message)
+            Exit Sub
+        Finally
+            If テキストＲＷ IsNot Nothing Then
+                テキストＲＷ.Close()
+            End If
         End Try
 
         MsgBox("「" + Nin1画面名称表示.Text + "」への保存が終わりました")
