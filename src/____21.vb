@@ -131,7 +131,7 @@ Module マッパー２１
             ROM書込番地 = &H3F7C7 : WRKデータ(ROM書込番地 + 0) = &H20 : WRKデータ(ROM書込番地 + 1) = &HCA : WRKデータ(ROM書込番地 + 2) = &H5C
             ROM書込番地 = &H3F815 : WRKデータ(ROM書込番地 + 0) = &H20 : WRKデータ(ROM書込番地 + 1) = &HCD : WRKデータ(ROM書込番地 + 2) = &H5C
             ROM書込番地 = &H3F9CF : WRKデータ(ROM書込番地 + 0) = &HEA : WRKデータ(ROM書込番地 + 1) = &HEA
-            ROM書込番地 = &H3F8DA : Chr(-7) : WRKデータ(ROM書込番地 + 0) = &H4C : WRKデータ(ROM書込番地 + 1) = &HBE : WRKデータ(ROM書込番地 + 2) = &H5C
+            ROM書込番地 = &H3F8DA : WRKデータ(ROM書込番地 + 0) = &H4C : WRKデータ(ROM書込番地 + 1) = &HBE : WRKデータ(ROM書込番地 + 2) = &H5C
 
             'これはサブルーチン追加分
             ROM書込番地 = &H3FA8E : WRKデータ(ROM書込番地 + 0) = &HA9 : WRKデータ(ROM書込番地 + 1) = &H7C : WRKデータ(ROM書込番地 + 2) = &H20 : WRKデータ(ROM書込番地 + 3) = &HBB : WRKデータ(ROM書込番地 + 4) = &H5C
