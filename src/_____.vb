@@ -5,6 +5,7 @@ Public Class テスト機能
     ''' </summary>
     Dim i As Integer
     Dim j As Integer
+    Dim 処理中 As Boolean
 
     '---------------------------------------------------------------------------------------------
     'クリック時 プロシージャ
@@ -27,6 +28,10 @@ Public Class テスト機能
         Dim data_buf As Integer
         Dim str() As String
         Dim str_write As System.Windows.Forms.ListViewItem
+
+        If 処理中 Then Exit Sub
+        処理中 = True
+        Try
 
         ' ListViewItem takes one string per column, and the list has a single column, so one
         ' element is enough.
@@ -129,7 +134,8 @@ Public Class テスト機能
                     str_buf(data_buf + j + 13) = data(15)
 
                     ' The handler runs on the UI thread, and this keeps the list repainting. Any
-                    ' other button clicked now runs inside this loop.
+                    ' other button clicked now runs inside this loop, except the read and write
+                    ' buttons, which are ignored while either handler is running.
                     My.Application.DoEvents()
                 Next j
                 ' After four passes data_buf reaches 131072, exactly the size of str_buf.
@@ -151,6 +157,9 @@ Public Class テスト機能
         str(0) = "読込終了しました"
         str_write = New System.Windows.Forms.ListViewItem(str)
         ListView1.Items.Add(str_write)
+        Finally
+            処理中 = False
+        End Try
     End Sub
 
     '---------------------------------------------------------------------------------------------
@@ -174,6 +183,10 @@ Public Class テスト機能
         Dim size As Integer
         Dim write_data_pointer As Integer
         Dim ll As Integer
+
+        If 処理中 Then Exit Sub
+        処理中 = True
+        Try
 
         write_data_pointer = 0
         ll = 0
@@ -265,8 +278,7 @@ Public Class テスト機能
             Address_mask = 0
 
             ' Up to ten polls with one second between them, so about ten seconds per block. If no
-            ' accepted status arrives, the loop moves to the next block without adding any list
-            ' entry.
+            ' accepted status arrives, an error entry is added and the handler stops.
             For i = 0 To 10 - 1
 
                 ' This is needed on every retry because the poll below switches the port to &HF9.
@@ -311,6 +323,14 @@ Public Class テスト機能
                     System.Threading.Thread.Sleep(1000)
                 End If
             Next i
+            If i = 10 Then
+                pin_out = &HFF : カメレオン入出力ポート設定(pin_out)
+                ReDim str(0)
+                str(0) = "ブロックNo:" & Hex(j) & " イレーズエラー"
+                str_data = New System.Windows.Forms.ListViewItem(str)
+                ListView1.Items.Add(str_data)
+                Exit Sub
+            End If
 
             j = j + &H80
 
@@ -527,5 +547,8 @@ Public Class テスト機能
         str(0) = "書込が終了しました"
         str_data = New System.Windows.Forms.ListViewItem(str)
         ListView1.Items.Add(str_data)
+        Finally
+            処理中 = False
+        End Try
     End Sub
 End Class
