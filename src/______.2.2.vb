@@ -24,6 +24,8 @@ Module マッパー９４
             Exit Function
         End If
 
+        マッパー９４_プログラム変更チェック = ret
+
     End Function
 
 End Module
