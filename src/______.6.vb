@@ -19,6 +19,8 @@ Module マッパー９３
             Exit Function
         End If
 
+        マッパー９３_プログラム変更チェック = ret
+
     End Function
 
 End Module
