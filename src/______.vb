@@ -413,9 +413,13 @@ Public Class データダンプ
         ' Both the address and length boxes are read as hex. The default length "100" is 256
         ' bytes. ダンプ表示 returns the next address, which is written back so that repeated clicks
         ' page forward.
-        Dim ADDRETMP As Integer = CInt("&H" & Trim(ダンプアドレス入力.Text))
-        ADDRETMP = ダンプ表示(読取データ, ADDRETMP, CInt("&H" & ダンプ長入力.Text), ListView2)
-        ダンプアドレス入力.Text = Hex(ADDRETMP)
+        Try
+            Dim ADDRETMP As Integer = CInt("&H" & Trim(ダンプアドレス入力.Text))
+            ADDRETMP = ダンプ表示(読取データ, ADDRETMP, CInt("&H" & ダンプ長入力.Text), ListView2)
+            ダンプアドレス入力.Text = Hex(ADDRETMP)
+        Catch
+            MsgBox("ダンプアドレスが無効です")
+        End Try
 
     End Sub
 
@@ -555,6 +559,7 @@ Public Class データダンプ
 
         FSreader = New FileStream(Trim(保存ファイル名入力.Text), FileMode.Open, FileAccess.Read)
         出力サイズ = FSreader.Read(読取データ, 0, 1024 * 1024)
+        Array.Clear(読取データ, 出力サイズ, 1024 * 1024 - 出力サイズ)
         FSreader.Close()
         FSreader.Dispose()
 
