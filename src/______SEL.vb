@@ -510,7 +510,9 @@ Partial Public Class マルチカート選択
         End If
         ' Subtraction binds tighter than Or, so the bank below is (122 - FCnt) Or &H80, the same
         ' mapping as the status list.
-        FCnt = Integer.Parse(選択登録番号入力)
+        If Not Integer.TryParse(選択登録番号入力, FCnt) OrElse FCnt < 1 OrElse FCnt > 99 Then
+            Exit Sub
+        End If
 
         登録番号値 = &H7A - FCnt Or &H80
         ＲＯＭバンク切替(&H5114, 登録番号値, &H3)
@@ -555,7 +557,7 @@ Partial Public Class マルチカート選択
         データ読取(WRKデータ, &H2000)
         NESファイルダンプ(WRKデータ, &H2000, LIST1)
 
-        比較ＷＫ = MemComp(拡張ＷＫ, 0, WRKデータ, 0, &H2000 - 1)
+        比較ＷＫ = MemComp(拡張ＷＫ, 0, WRKデータ, 0, &H2000)
         If (比較ＷＫ <> 0) Then
             MsgBox("ファイルの内容とカセットの内容が一致しません。原因を調べて下さい")
         Else
