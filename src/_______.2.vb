@@ -126,6 +126,7 @@ Partial Public Class マルチカート選択
             Stream.Close()
             Stream.Dispose()
         Catch
+            If Stream IsNot Nothing Then Stream.Close()
             MsgBox(Me.NESファイル名入力.Text & "　に書き込みできません" & vbCrLf & _
                    "ドライブ名、フォルダー名が無い場合、" & vbCrLf & _
                    "あるいはファイル名に無効な文字が指定されています")
@@ -632,6 +633,7 @@ Partial Public Class マルチカート選択
                 Stream.Close()
             End If
         Catch
+            戻り = 1
         End Try
         Return 戻り
     End Function
