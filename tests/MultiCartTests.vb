@@ -117,8 +117,10 @@ Public Class MultiCartTests
             w.行挿入ボタン(0).PerformClick()
             Assert.Equal({"", "ins0", "ins1"}, {w.表示タイトル名(0).Text, w.表示タイトル名(1).Text, w.表示タイトル名(2).Text})
             Assert.Equal("2", w.選択番号(2).Text)
+            ドロップ(w.選択ファイル名(63), ゲーム("ins63"))
             w.行削除ボタン(0).PerformClick()
             Assert.Equal({"ins0", "ins1", ""}, {w.表示タイトル名(0).Text, w.表示タイトル名(1).Text, w.表示タイトル名(2).Text})
+            Assert.Equal({"ins63", ""}, {w.表示タイトル名(62).Text, w.表示タイトル名(63).Text})
         Finally
             閉じる(w)
         End Try
