@@ -104,10 +104,10 @@ Public Class NIN1画面保存読込
         i = 0
         For 行 As Integer = 0 To メニュー行内容数 - 1
             Dim 単語配列() As String = Split(メニュー行内容(行), vbTab, -1, CompareMethod.Text)
-            ' Rows are read until the first one with an empty title. Each row is expected to have
-            ' at least 8 tab fields.
+            ' Rows with an empty title are passed over. Each other row is expected to have at
+            ' least 8 tab fields.
             If 単語配列(0) = "" Then
-                Exit For
+                Continue For
             End If
 
             識別符号 = ""

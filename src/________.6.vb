@@ -143,7 +143,7 @@ Partial Public Class マルチカート選択
 
         Dim チート数 As Integer
         Dim ワークアドレス As Integer
-        Dim 一時記録(256) As Byte
+        Dim 一時記録(4 * (7 + 33 * 5 + 5)) As Byte
         Dim 最小アドレス As Integer
         Dim 消費バイト数 As Integer
 
@@ -185,7 +185,7 @@ Partial Public Class マルチカート選択
 
         'XTRファイル内容を理解できるものだけを読み込むルーチン
 
-        While XTRﾌｧｲﾙ内容.Peek() >= 0
+        While XTRﾌｧｲﾙ内容.Peek() >= 0 AndAlso X <= UBound(ｽﾀｯｸ情報)
             記録情報 = XTRﾌｧｲﾙ内容.ReadLine()
 
             ' Lines shorter than 2 characters or starting with * ; ' - # " or / are skipped.
@@ -216,6 +216,7 @@ Partial Public Class マルチカート選択
             ' The first token is the hex address. Repeated spaces leave empty tokens, so the value
             ' is the next non-empty token.
             Do
+                If ﾎﾟｲﾝﾀ > UBound(カットデータ) Then GoTo スキップ
                 If Trim(カットデータ(ﾎﾟｲﾝﾀ)) = " " Or Trim(カットデータ(ﾎﾟｲﾝﾀ)) = "" Then
                     ﾎﾟｲﾝﾀ += 1
                 Else
@@ -653,8 +654,8 @@ Partial Public Class マルチカート選択
 
         For 内部カウンタ = 0 To 最大作成テーブル数 - 1
 
-            ' Rows with an empty PRG label are skipped. Saved lines keep their row index, but the
-            ' count only includes filled rows.
+            ' Rows with an empty PRG label are skipped. Saved lines keep their row index, and the
+            ' count runs up to the last filled row.
             If PRGページ数表示(内部カウンタ).Text = "" Then GoTo スキップ1
 
 
@@ -701,7 +702,7 @@ Partial Public Class マルチカート選択
             行内容 += CHRサイズ & vbTab
 
             メニュー行内容(内部カウンタ) = 行内容
-            メニュー行内容数 += 1
+            メニュー行内容数 = 内部カウンタ + 1
 
 スキップ1:
 
@@ -722,6 +723,7 @@ Partial Public Class マルチカート選択
 
         ' Only fields 0 to 5 are restored; the two size fields are ignored.
         For 内部カウンタ = 0 To メニュー行内容数 - 1
+            If メニュー行内容(内部カウンタ) = "" Then Continue For
             デリミタ = Split(メニュー行内容(内部カウンタ), vbTab, , vbTextCompare)
 
             選択番号(内部カウンタ).Text = デリミタ(0)

@@ -281,6 +281,8 @@ Public Class MultiCartTests
         Dim 保存 = 実行フォルダ名 & "/Nin1画面情報/テスト画面.txt"
         Try
             ドロップ(w.選択ファイル名(0), ゲーム("save0"))
+            '空の行の後の行も保存される（読み戻すと詰めて並ぶ）
+            ドロップ(w.選択ファイル名(2), ゲーム("save2"))
             画面操作予約(Of NIN1画面保存読込)(Sub(d)
                                                  d.Nin1画面名称表示.Text = "テスト画面"
                                                  d.Nin1画面ファイルに保存ボタン.PerformClick()
@@ -299,6 +301,7 @@ Public Class MultiCartTests
             w.Nin1画面保存読込ボタン.PerformClick()
             Assert.EndsWith("save0.nes", w.選択ファイル名(0).Text)
             Assert.Equal({"save0", "2"}, {w.表示タイトル名(0).Text, w.PRGページ数表示(0).Text})
+            Assert.EndsWith("save2.nes", w.選択ファイル名(1).Text)
         Finally
             File.Delete(保存)
             RamCassetteWriter.My.MyProject.Forms.NIN1画面保存読込.Dispose()
