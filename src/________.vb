@@ -128,7 +128,7 @@ Public Class バックアップ処理
 
             If 書込を許可するかどうか = MsgBoxResult.No Then
                 MsgBox("カセットへの書き込みは中止しました")
-                ' Only this answer skips the read-back check below.
+                ' This answer, like cancelling the open dialog, skips the read-back check below.
                 Return
             Else
                 'ここでカセットの先頭アドレスを特定する
@@ -204,9 +204,10 @@ Public Class バックアップ処理
                 End If
                 MsgBox("電池バックアップデータ「" + 読込ダイアログ.FileName + "」をカセットに書込みました")
             End If
+        Else
+            Return
         End If
-        ' This is reached after a write and also when the open dialog is cancelled. In the second
-        ' case the comparison runs against the all-zero file buffer.
+        ' This is reached only after a write.
         MsgBox("書き込んだカセットの内容を読んでみます")
 
         ListView1.Items.Add(New ListViewItem("カセットから読み取ったデータ"))
@@ -255,7 +256,7 @@ Public Class バックアップ処理
             データ読取(WRKデータ, &H2000)
             NESファイルダンプ(WRKデータ, &H2000, ListView1)
         End If
-        result = MemComp(ファイル読込データ, 0, WRKデータ, 0, &H2000 - 1)
+        result = MemComp(ファイル読込データ, 0, WRKデータ, 0, &H2000)
         If result <> 0 Then
             MsgBox("ファイルの内容とカセットの内容が一致しません。原因を調べて下さい")
         Else
@@ -265,12 +266,15 @@ Public Class バックアップ処理
 
     Private Sub バックアップ処理_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
-        ' Mapper 5 and any other value leave the designer default, mapper 1, checked.
+        ' Any other value leaves the designer default, mapper 1, checked.
         If マッパー番号 = &H1 Then
             RadioButton1.Checked = True
         End If
         If マッパー番号 = &H4 Then
             RadioButton2.Checked = True
+        End If
+        If マッパー番号 = &H5 Then
+            RadioButton3.Checked = True
         End If
 
     End Sub
