@@ -1,4 +1,4 @@
-'メニューの背景色・文字色の番号（FORM1.12.vb, Form1.13.vb, Form1.14.vb が既定インスタンスから読む）
+'メニューの背景色・文字色の番号（Form1.SVX読取.vb, Form1.SVX読取４.vb, Form1.SVX読取_20.vb が既定インスタンスから読む）
 Public Class ユーザ設定
 
 End Class
