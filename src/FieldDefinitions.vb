@@ -50,7 +50,7 @@ Module FieldDefinitions
     Public SVX_SUB() As Byte
     Public SVX_SUB4() As Byte
     Public savツール2() As Byte
-    Public savツール22() As Byte
+    Public savツール21() As Byte
     Public メニュー() As Byte
 
     'リソースから各ＦＬＤを取得する
@@ -101,7 +101,7 @@ Module FieldDefinitions
         SVX_SUB = My.Resources.SVX_SUB
         SVX_SUB4 = My.Resources.SVX_SUB4
         savツール2 = My.Resources.SAVツール2
-        savツール22 = My.Resources.SAVツール21
+        savツール21 = My.Resources.SAVツール21
         メニュー = My.Resources.メニュー
     End Sub
 

@@ -598,7 +598,7 @@ Partial Public Class Form1
 	'--------------------------------------------------------------------------
 	'■N64 FLASH読込ボタンを押したとき
 	'--------------------------------------------------------------------------
-	Private Sub ButtonButton_N64_FLASH読込_Click(sender As Object, e As EventArgs)
+	Private Sub Button_N64_FLASH読込_Click(sender As Object, e As EventArgs)
 		Dim TEXT89 As String
 		Dim DATA(64) As Byte
 		Dim FILENO As IO.FileStream

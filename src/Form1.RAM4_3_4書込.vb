@@ -9,7 +9,7 @@ Partial Public Class Form1
         Dim r As Integer
         Dim BNK_NO As Integer
         Dim 書込アドレス As Integer
-        Dim プログレス As Integer
+        Dim 書込済回数 As Integer
 
         If (CHRサイズ = 0) Then
             MsgBox("CHRサイズがゼロなので書込みできません")
@@ -71,7 +71,7 @@ mch1:
         ＲＯＭバンク切替(&H8001, 0, 3)
 
         書込アドレス = 0
-        プログレス = 0
+        書込済回数 = 0
 
         ' Only the last four 8 KB banks of the cartridge are written. Example: FROM_PRGサイズ =
         ' &H80000 gives banks 60 to 63. 書込アドレス wraps at &H8000, so these banks take the 32 KB
@@ -83,10 +83,10 @@ mch1:
                 Return 1
             End If
             書込アドレス = 書込アドレス + &H2000
-            プログレス = プログレス + 1
+            書込済回数 = 書込済回数 + 1
 
             ' A nonzero result from LIST_MSG aborts the write with 1.
-            r = LIST_MSG("PRG-書込み回数 : " & プログレス & "/4")
+            r = LIST_MSG("PRG-書込み回数 : " & 書込済回数 & "/4")
             If 書込アドレス = &H8000 Then 書込アドレス = 0
             If r <> 0 Then Return 1
         Next
@@ -98,7 +98,7 @@ mch1:
         LIST_MSG("CHR-書込み開始  全回数:" & CHRサイズ \ &H800)
 
         書込アドレス = 0
-        プログレス = 0
+        書込済回数 = 0
 
         ' CHR is written in 2 KB steps with the bank value doubled. Example: step 3 selects 6.
         ' 書込アドレス wraps at CHRサイズ.
@@ -109,10 +109,10 @@ mch1:
             r = カセット書込(CHRデータ, 書込アドレス, &H800, 12, 15)
             If r <> 0 Then Return 1
             書込アドレス = 書込アドレス + &H800
-            プログレス = プログレス + 1
+            書込済回数 = 書込済回数 + 1
 
             If 書込アドレス = CHRサイズ Then 書込アドレス = 0
-            r = LIST_MSG("CHR-書込み回数 : " & プログレス & "/" & CHRサイズ \ &H800)
+            r = LIST_MSG("CHR-書込み回数 : " & 書込済回数 & "/" & CHRサイズ \ &H800)
             If r <> 0 Then Return 1
         Next
 

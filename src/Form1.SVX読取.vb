@@ -357,10 +357,10 @@ Partial Public Class Form1
         MemCopy2(SVX_TOP, 0, WRKデータ, &H2000 * (p - 1), &H2000)
         MemCopy2(FieldDefinitions.savツール2, 0, WRKデータ, FROM_PRGサイズ - &H6000, &H2000)
         ' This overwrites the first 0x800 bytes of the bank written just above.
-        MemCopy2(FieldDefinitions.savツール22, &H1000, WRKデータ, FROM_PRGサイズ - &H6000, &H800)
+        MemCopy2(FieldDefinitions.savツール21, &H1000, WRKデータ, FROM_PRGサイズ - &H6000, &H800)
         If FROM_CHRサイズ <> 0 Then
             ' It appends one 8 KB CHR bank. CHRサイズ grows so the written file includes it.
-            MemCopy2(FieldDefinitions.savツール22, 0, CHRデータ, CHRサイズ, &H2000)
+            MemCopy2(FieldDefinitions.savツール21, 0, CHRデータ, CHRサイズ, &H2000)
             CHRサイズ += &H2000
         Else
         End If

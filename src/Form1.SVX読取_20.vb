@@ -350,7 +350,7 @@ Partial Public Class Form1
 
         MemCopy2(FieldDefinitions.RAM_put, 0, WRKデータ, FROM_PRGサイズ - (1024 * 8) + 5888, 256)
 
-        MemCopy2(FieldDefinitions.savツール22, 4096, WRKデータ, FROM_PRGサイズ - (1024 * 24), 2048)
+        MemCopy2(FieldDefinitions.savツール21, 4096, WRKデータ, FROM_PRGサイズ - (1024 * 24), 2048)
 
         ' The flag depends on whether page 8 (offset 65536) or page 16 (offset 131072) starts with
         ' FF. The page 8 test wins.

@@ -134,7 +134,7 @@ Partial Public Class Form1
         Dim c_bank As Integer
         Dim c_seg As Integer
         Dim i As Integer
-        Dim Buff_type As Integer
+        Dim 読取CHRサイズ As Integer
         Dim size_In As Integer
         Dim File_typ As String
         Dim File_Name As String
@@ -289,9 +289,9 @@ Partial Public Class Form1
 
             ' PRG is read before CHR because CHR follows PRG in the file.
             tmp_siz = fs.Read(PRGデータ, 0, PRGサイズ)
-            Buff_type = fs.Read(CHRデータ, 0, 1024 * 1024)
-            CHRサイズ = Buff_type
-            If Buff_type = 0 Then
+            読取CHRサイズ = fs.Read(CHRデータ, 0, 1024 * 1024)
+            CHRサイズ = 読取CHRサイズ
+            If 読取CHRサイズ = 0 Then
                 CHRサイズ = 0
             End If
             fs.Close()

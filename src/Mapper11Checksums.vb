@@ -9,12 +9,12 @@ Module Mapper11Checksums
     ''' </summary>
     Function Mapper11CheckProgramChange() As Integer
 
-        Dim addr As Integer
-        addr = プログラム変更チェック(ram_mod_11_1)
-        If (addr = 0) Then
+        Dim ret As Integer
+        ret = プログラム変更チェック(ram_mod_11_1)
+        If (ret = 0) Then
             Return (0)
         Else
-            Return addr
+            Return ret
         End If
 
     End Function

@@ -330,7 +330,7 @@ Partial Module Module1
 
     Public Function 履歴情報更新(ByVal 追加ファイル名 As String) As Integer
         履歴情報 = My.Settings("履歴情報")
-        Dim 履歴情報Sputing() As String
+        Dim 履歴行() As String
 
         Dim cnt As Integer
         Dim lpos As Integer
@@ -344,15 +344,15 @@ Partial Module Module1
         new_hist = Format(Now, "yyyy年MM月dd日 HH時mm分ss秒") + " " + 追加ファイル名
 
 
-        履歴情報Sputing = Split(履歴情報, vbCrLf)
-        For cnt = 0 To 履歴情報Sputing.Length - 1
-            If 履歴情報Sputing(cnt).Length = 0 Then
+        履歴行 = Split(履歴情報, vbCrLf)
+        For cnt = 0 To 履歴行.Length - 1
+            If 履歴行(cnt).Length = 0 Then
                 Continue For
             End If
             lpos = 1
-            hist_time = Mid(履歴情報Sputing(cnt), lpos, 21)
+            hist_time = Mid(履歴行(cnt), lpos, 21)
             lpos = 21 + 2
-            hist_name = Mid(履歴情報Sputing(cnt), lpos, 履歴情報Sputing(cnt).Length - lpos + 1)
+            hist_name = Mid(履歴行(cnt), lpos, 履歴行(cnt).Length - lpos + 1)
             ' The comparison ignores case. An older entry for the same file is dropped, so each
             ' file appears once, newest first.
             r = StrComp(追加ファイル名, hist_name, CompareMethod.Text)
@@ -545,26 +545,26 @@ Partial Module Module1
     End Sub
 
     Function 初期命令群保存設定(ByVal データ() As Byte, ByVal データ長 As Integer) As Integer
-        Dim 影クラス() As Byte = New Byte(13) {}
+        Dim 置換命令群() As Byte = New Byte(13) {}
         Dim i, c, b As Integer
         Dim 移動先 As Integer
 
 
         'ここに転送文を保存
-        影クラス(0) = &HA9
-        影クラス(1) = &H80
-        影クラス(2) = &H8D
-        影クラス(3) = &H1
-        影クラス(4) = &HA0          'SLOTIN GPFW_WRITE3
-        影クラス(5) = &H8D
-        影クラス(6) = &H0
-        影クラス(7) = &H80
-        影クラス(8) = &H8D
-        影クラス(9) = &H1
-        影クラス(10) = &H80
-        影クラス(11) = &H4C
-        影クラス(12) = &H1
-        影クラス(13) = GPFW_BREAD
+        置換命令群(0) = &HA9
+        置換命令群(1) = &H80
+        置換命令群(2) = &H8D
+        置換命令群(3) = &H1
+        置換命令群(4) = &HA0          'SLOTIN GPFW_WRITE3
+        置換命令群(5) = &H8D
+        置換命令群(6) = &H0
+        置換命令群(7) = &H80
+        置換命令群(8) = &H8D
+        置換命令群(9) = &H1
+        置換命令群(10) = &H80
+        置換命令群(11) = &H4C
+        置換命令群(12) = &H1
+        置換命令群(13) = GPFW_BREAD
 
         ' Little-endian word at データ長-4 and -3. Below &HC000, 0 is returned and データ is left
         ' untouched.
@@ -577,7 +577,7 @@ Partial Module Module1
 
         '上書き保存
         MemCopy2(データ, 移動先, データ_6FE0, 0, &H20)
-        MemCopy2(影クラス, 0, データ, 移動先, 14)
+        MemCopy2(置換命令群, 0, データ, 移動先, 14)
 
         データ(データ長 - 4) = c Mod &H100
         データ(データ長 - 3) = c \ &H100
@@ -612,8 +612,8 @@ Partial Module Module1
 
     Function ＲＡＭ４_FFサーチ(ByVal データ() As Byte) As Integer
         Dim i As Integer
-        Dim cc2 As Integer
-        Dim KGPFW_WRITE3 As Integer
+        Dim 確保アドレス As Integer
+        Dim 空き位置 As Integer
         Dim start_adr As Integer
         Dim paaa As Integer
         Dim KDATA_6FD0 As Integer
@@ -621,11 +621,11 @@ Partial Module Module1
 
         ' The preferred spot is 16 bytes before the end. It is used as is when its 8 bytes are all
         ' FF or all 00.
-        KGPFW_WRITE3 = PRGサイズ - 16
-        If データ(KGPFW_WRITE3 + 0) = &HFF And データ(KGPFW_WRITE3 + 1) = &HFF And データ(KGPFW_WRITE3 + 2) = &HFF And データ(KGPFW_WRITE3 + 3) = &HFF And データ(KGPFW_WRITE3 + 4) = &HFF And
-    データ(KGPFW_WRITE3 + 5) = &HFF And データ(KGPFW_WRITE3 + 6) = &HFF And データ(KGPFW_WRITE3 + 7) = &HFF Then
-        ElseIf データ(KGPFW_WRITE3 + 0) = 0 And データ(KGPFW_WRITE3 + 1) = 0 And データ(KGPFW_WRITE3 + 2) = 0 And データ(KGPFW_WRITE3 + 3) = 0 And データ(KGPFW_WRITE3 + 4) = 0 And
-    データ(KGPFW_WRITE3 + 5) = 0 And データ(KGPFW_WRITE3 + 6) = 0 And データ(KGPFW_WRITE3 + 7) = 0 Then
+        空き位置 = PRGサイズ - 16
+        If データ(空き位置 + 0) = &HFF And データ(空き位置 + 1) = &HFF And データ(空き位置 + 2) = &HFF And データ(空き位置 + 3) = &HFF And データ(空き位置 + 4) = &HFF And
+    データ(空き位置 + 5) = &HFF And データ(空き位置 + 6) = &HFF And データ(空き位置 + 7) = &HFF Then
+        ElseIf データ(空き位置 + 0) = 0 And データ(空き位置 + 1) = 0 And データ(空き位置 + 2) = 0 And データ(空き位置 + 3) = 0 And データ(空き位置 + 4) = 0 And
+    データ(空き位置 + 5) = 0 And データ(空き位置 + 6) = 0 And データ(空き位置 + 7) = 0 Then
         Else
 
 
@@ -636,17 +636,17 @@ Partial Module Module1
             For kkk = paaa To start_adr Step -1
                 If データ(kkk + 0) = &HFF And データ(kkk + 1) = &HFF And データ(kkk + 2) = &HFF And データ(kkk + 3) = &HFF And データ(kkk + 4) = &HFF And
             データ(kkk + 5) = &HFF And データ(kkk + 6) = &HFF And データ(kkk + 7) = &HFF Then
-                    KGPFW_WRITE3 = kkk
+                    空き位置 = kkk
                     GoTo P13F_RAM4_FF_continue
                 End If
                 If データ(kkk + 0) = 0 And データ(kkk + 1) = 0 And データ(kkk + 2) = 0 And データ(kkk + 3) = 0 And データ(kkk + 4) = 0 And
                    データ(kkk + 5) = 0 And データ(kkk + 6) = 0 And データ(kkk + 7) = 0 Then
-                    KGPFW_WRITE3 = kkk
+                    空き位置 = kkk
                     GoTo P13F_RAM4_FF_continue
                 End If
             Next kkk
 
-            KGPFW_WRITE3 = PRGサイズ - 16
+            空き位置 = PRGサイズ - 16
             LIST_MSG("空き領域無し1")
             ' These fixed offsets run up to &HFFFD, so データ must be at least 64 KB here. Without
             ' this match, control falls through to the label and the patch goes to PRGサイズ - 16.
@@ -676,11 +676,11 @@ P13F_RAM4_FF_continue:
         ' And binds looser than minus, so this is (65536 - distance from the end) And 65535: the
         ' CPU address of the spot when the last byte of データ sits at &HFFFF. Example: PRGサイズ &H8000
         ' and a spot at &H7FF0 give &HFFF0.
-        cc2 = 65536 - (PRGサイズ - KGPFW_WRITE3) And 65535
+        確保アドレス = 65536 - (PRGサイズ - 空き位置) And 65535
 
         start_adr = データ(PRGサイズ - 4) + データ(PRGサイズ - 3) * 256
 
-        LIST_MSG("*NMI:" + Hex(start_adr) + " 確保アドレス:" + Hex(cc2))
+        LIST_MSG("*NMI:" + Hex(start_adr) + " 確保アドレス:" + Hex(確保アドレス))
         ' For a 16 KB PRG the vector and patch are written &H4000 further on, so データ must then be
         ' at least &H8000 long. The search and the logged word use the lower copy.
         If PRGサイズ = &H4000 Then
@@ -688,17 +688,17 @@ P13F_RAM4_FF_continue:
         Else
             paaa = 0
         End If
-        データ(PRGサイズ + paaa - 4) = cc2 Mod &H100
-        データ(PRGサイズ + paaa - 3) = cc2 \ &H100
+        データ(PRGサイズ + paaa - 4) = 確保アドレス Mod &H100
+        データ(PRGサイズ + paaa - 3) = 確保アドレス \ &H100
 
-        データ(KGPFW_WRITE3 + paaa + 0) = &HA9
-        データ(KGPFW_WRITE3 + paaa + 1) = &H80
-        データ(KGPFW_WRITE3 + paaa + 2) = &H8D
-        データ(KGPFW_WRITE3 + paaa + 3) = &H1
-        データ(KGPFW_WRITE3 + paaa + 4) = &HA0
-        データ(KGPFW_WRITE3 + paaa + 5) = &H4C
-        データ(KGPFW_WRITE3 + paaa + 6) = &H1
-        データ(KGPFW_WRITE3 + paaa + 7) = GPFW_BREAD
+        データ(空き位置 + paaa + 0) = &HA9
+        データ(空き位置 + paaa + 1) = &H80
+        データ(空き位置 + paaa + 2) = &H8D
+        データ(空き位置 + paaa + 3) = &H1
+        データ(空き位置 + paaa + 4) = &HA0
+        データ(空き位置 + paaa + 5) = &H4C
+        データ(空き位置 + paaa + 6) = &H1
+        データ(空き位置 + paaa + 7) = GPFW_BREAD
 
 
         Return Nothing
@@ -706,55 +706,55 @@ P13F_RAM4_FF_continue:
 
 
     Function ＲＡＭ４_FFサーチ_13(ByVal データ() As Byte) As Integer
-        Dim i, ss, KGPFW_WRITE3, addr_13F0 As Integer
+        Dim i, ss, 空き位置, 確保アドレス As Integer
         Dim vKDATA_6FD0 As Integer
         vKDATA_6FD0 = PRGサイズ - &H2000
 
-        addr_13F0 = &HE000  '画面使用中止設定
+        確保アドレス = &HE000  '画面使用中止設定
         ' First looks for 13 consecutive FF bytes in the last 8 KB, lowest offset first. Only if
         ' none exist does the second loop look for 13 zero bytes. Returns -1 if neither is found.
-        For KGPFW_WRITE3 = PRGサイズ - &H2000 To PRGサイズ - 16
-            If データ(KGPFW_WRITE3 + 0) = &HFF And データ(KGPFW_WRITE3 + 1) = &HFF And データ(KGPFW_WRITE3 + 2) = &HFF And データ(KGPFW_WRITE3 + 3) = &HFF And データ(KGPFW_WRITE3 + 4) = &HFF And
-            データ(KGPFW_WRITE3 + 5) = &HFF And データ(KGPFW_WRITE3 + 6) = &HFF And データ(KGPFW_WRITE3 + 7) = &HFF And
-            データ(KGPFW_WRITE3 + 8) = &HFF And データ(KGPFW_WRITE3 + 9) = &HFF And データ(KGPFW_WRITE3 + 10) = &HFF And データ(KGPFW_WRITE3 + 11) = &HFF And
-            データ(KGPFW_WRITE3 + 12) = &HFF Then
+        For 空き位置 = PRGサイズ - &H2000 To PRGサイズ - 16
+            If データ(空き位置 + 0) = &HFF And データ(空き位置 + 1) = &HFF And データ(空き位置 + 2) = &HFF And データ(空き位置 + 3) = &HFF And データ(空き位置 + 4) = &HFF And
+            データ(空き位置 + 5) = &HFF And データ(空き位置 + 6) = &HFF And データ(空き位置 + 7) = &HFF And
+            データ(空き位置 + 8) = &HFF And データ(空き位置 + 9) = &HFF And データ(空き位置 + 10) = &HFF And データ(空き位置 + 11) = &HFF And
+            データ(空き位置 + 12) = &HFF Then
                 GoTo P13F__RAM4_FF_continue1
             End If
-            ' addr_13F0 takes the last 8 KB as starting at &HE000, so a hit at PRGサイズ - &H2000 +
+            ' 確保アドレス takes the last 8 KB as starting at &HE000, so a hit at PRGサイズ - &H2000 +
             ' &H100 returns &HE100.
-            addr_13F0 += 1
+            確保アドレス += 1
         Next
 
-        addr_13F0 = &HE000  '画面使用中止設定
-        For KGPFW_WRITE3 = PRGサイズ - &H2000 To PRGサイズ - 16
-            If データ(KGPFW_WRITE3 + 0) = 0 And データ(KGPFW_WRITE3 + 1) = 0 And データ(KGPFW_WRITE3 + 2) = 0 And データ(KGPFW_WRITE3 + 3) = 0 And データ(KGPFW_WRITE3 + 4) = 0 And
-            データ(KGPFW_WRITE3 + 5) = 0 And データ(KGPFW_WRITE3 + 6) = 0 And データ(KGPFW_WRITE3 + 7) = 0 And
-            データ(KGPFW_WRITE3 + 8) = 0 And データ(KGPFW_WRITE3 + 9) = 0 And データ(KGPFW_WRITE3 + 10) = 0 And データ(KGPFW_WRITE3 + 11) = 0 And
-            データ(KGPFW_WRITE3 + 12) = 0 Then
+        確保アドレス = &HE000  '画面使用中止設定
+        For 空き位置 = PRGサイズ - &H2000 To PRGサイズ - 16
+            If データ(空き位置 + 0) = 0 And データ(空き位置 + 1) = 0 And データ(空き位置 + 2) = 0 And データ(空き位置 + 3) = 0 And データ(空き位置 + 4) = 0 And
+            データ(空き位置 + 5) = 0 And データ(空き位置 + 6) = 0 And データ(空き位置 + 7) = 0 And
+            データ(空き位置 + 8) = 0 And データ(空き位置 + 9) = 0 And データ(空き位置 + 10) = 0 And データ(空き位置 + 11) = 0 And
+            データ(空き位置 + 12) = 0 Then
                 GoTo P13F__RAM4_FF_continue1
             End If
-            addr_13F0 += 1
+            確保アドレス += 1
         Next
 
         Return -1
 P13F__RAM4_FF_continue1:
-        データ(KGPFW_WRITE3 + 0) = &HA9 'LDA #
-        データ(KGPFW_WRITE3 + 1) = &H7
-        データ(KGPFW_WRITE3 + 2) = &H8D
-        データ(KGPFW_WRITE3 + 3) = &H0
-        データ(KGPFW_WRITE3 + 4) = &H80
-        データ(KGPFW_WRITE3 + 5) = &HA9
-        データ(KGPFW_WRITE3 + 6) = &H3B
-        データ(KGPFW_WRITE3 + 7) = &H8D
-        データ(KGPFW_WRITE3 + 8) = &H1
-        データ(KGPFW_WRITE3 + 9) = &H80
+        データ(空き位置 + 0) = &HA9 'LDA #
+        データ(空き位置 + 1) = &H7
+        データ(空き位置 + 2) = &H8D
+        データ(空き位置 + 3) = &H0
+        データ(空き位置 + 4) = &H80
+        データ(空き位置 + 5) = &HA9
+        データ(空き位置 + 6) = &H3B
+        データ(空き位置 + 7) = &H8D
+        データ(空き位置 + 8) = &H1
+        データ(空き位置 + 9) = &H80
 
 
-        データ(KGPFW_WRITE3 + 10) = &H4C
-        データ(KGPFW_WRITE3 + 11) = &HE0
-        データ(KGPFW_WRITE3 + 12) = &HBF
+        データ(空き位置 + 10) = &H4C
+        データ(空き位置 + 11) = &HE0
+        データ(空き位置 + 12) = &HBF
 
-        Return addr_13F0
+        Return 確保アドレス
 
     End Function
 

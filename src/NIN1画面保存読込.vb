@@ -24,7 +24,7 @@ Public Class NIN1画面保存読込
         Dim NESファイル名 As String
         Dim 内容配列 As String()
         Dim ファイルの作成日時 As String
-        Dim 返送値 As String
+        Dim 読込行 As String
         Dim ＣＳＶ行情報数 As Integer
         Dim i As Integer
 
@@ -33,7 +33,7 @@ Public Class NIN1画面保存読込
             'フォルダーがない時は作成する
             System.IO.Directory.CreateDirectory(実行フォルダ名 + "\Nin1画面情報\")
         End If
-        Dim ssdirs As String() = System.IO.Directory.GetFiles(実行フォルダ名 + "\Nin1画面情報\", "*.txt", System.IO.SearchOption.TopDirectoryOnly)
+        Dim 画面ファイル一覧 As String() = System.IO.Directory.GetFiles(実行フォルダ名 + "\Nin1画面情報\", "*.txt", System.IO.SearchOption.TopDirectoryOnly)
         '一覧の所を初期化する
         ListView1.Items.Clear()
         ' Items.Clear cannot be used on a ComboBox while DataSource is set, so it is unbound
@@ -42,16 +42,16 @@ Public Class NIN1画面保存読込
         NIn1名称ボックス.Items.Clear()
 
         i = 0
-        Dim スタッフ如月 As System.IO.StreamReader
-        For j As Integer = 0 To ssdirs.Length - 1
+        Dim テキスト読込 As System.IO.StreamReader
+        For j As Integer = 0 To 画面ファイル一覧.Length - 1
 
-            スタッフ如月 = New StreamReader(ssdirs(j), System.Text.Encoding.Default)
+            テキスト読込 = New StreamReader(画面ファイル一覧(j), System.Text.Encoding.Default)
             ファイル名 = ""
-            Do While スタッフ如月.Peek() >= 0
+            Do While テキスト読込.Peek() >= 0
                 'ファイルの１行目を読み込む
-                返送値 = スタッフ如月.ReadLine()
+                読込行 = テキスト読込.ReadLine()
                 '１行をタブ区切りで読込配列に入れる
-                内容配列 = Split(返送値, vbTab, -1, CompareMethod.Text)
+                内容配列 = Split(読込行, vbTab, -1, CompareMethod.Text)
                 ＣＳＶ行情報数 = 内容配列.Length
                 ' A file whose first line has fewer than 4 fields is not listed. Only the first
                 ' line is read, because of the Exit Do below.
@@ -59,12 +59,12 @@ Public Class NIN1画面保存読込
                     Exit Do
                 End If
 
-                ファイル名 = System.IO.Path.GetFileNameWithoutExtension(ssdirs(j))
+                ファイル名 = System.IO.Path.GetFileNameWithoutExtension(画面ファイル一覧(j))
                 ＲＡＭタイプ = 内容配列(0)
                 PRGサイズ = 内容配列(1)
                 CHRサイズ = 内容配列(2)
                 NESファイル名 = 内容配列(3)
-                ファイルの作成日時 = Format(File.GetLastWriteTime(ssdirs(j)), "yyyy/MM/dd HH:mm:ss")
+                ファイルの作成日時 = Format(File.GetLastWriteTime(画面ファイル一覧(j)), "yyyy/MM/dd HH:mm:ss")
 
                 ' The order follows the column headers: the date comes before the NES file name.
                 Dim 書込内容() As String = {i + 1, ファイル名, ＲＡＭタイプ, PRGサイズ, CHRサイズ, ファイルの作成日時, NESファイル名}
@@ -73,7 +73,7 @@ Public Class NIN1画面保存読込
                 NIn1名称ボックス.Items.Add(ファイル名)
                 Exit Do
             Loop
-            スタッフ如月.Close()
+            テキスト読込.Close()
             ' i counts files, not listed rows, so a skipped file leaves a gap in the No. column.
             i = i + 1
         Next
@@ -278,17 +278,17 @@ Public Class NIN1画面保存読込
         ' Column 1 holds the file name without its extension. This rebuilds the path that 一覧表示
         ' found.
         Dim ファイル名 As String = 実行フォルダ名 + "\Nin1画面情報\" + 選択行 + ".txt"
-        Dim スタッフ睦月 As System.IO.StreamReader
-        スタッフ睦月 = New StreamReader(ファイル名, System.Text.Encoding.Default)
+        Dim テキスト読込 As System.IO.StreamReader
+        テキスト読込 = New StreamReader(ファイル名, System.Text.Encoding.Default)
         Dim 行数 As Integer = 0
         ListView2.Items.Clear()
 
-        Do While スタッフ睦月.Peek() >= 0
+        Do While テキスト読込.Peek() >= 0
             'テキストファイルの１行を読み込む
-            Dim 返送行値 As String
-            返送行値 = スタッフ睦月.ReadLine()
+            Dim 読込行 As String
+            読込行 = テキスト読込.ReadLine()
             Dim 単語配列() As String
-            単語配列 = Split(返送行値, vbTab, -1, CompareMethod.Text)
+            単語配列 = Split(読込行, vbTab, -1, CompareMethod.Text)
             Dim 単語数 As Integer = 単語配列.Length
             ' Reading stops at the first line with fewer than 4 fields, so anything after a blank
             ' line is ignored.
@@ -312,7 +312,7 @@ Public Class NIN1画面保存読込
             End If
             行数 = 行数 + 1
         Loop '読み込んだものが無くなるまで繰り返す
-        スタッフ睦月.Close()
+        テキスト読込.Close()
         ' This sets the save name to the loaded file, so saving overwrites it after the overwrite
         ' prompt.
         Nin1画面名称表示.Text = 選択行

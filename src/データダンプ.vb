@@ -341,7 +341,7 @@ Public Class データダンプ
     '*	資料	:
     '****************************************************************************************************
     Private Sub 保存_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 保存.Click
-        Dim FSreader As System.IO.FileStream
+        Dim FSwriter As System.IO.FileStream
         ' A value of zero means no read or load has filled 読取データ yet.
         If 出力サイズ = 0 Then
             MsgBox("保存するデータが作成されていません")
@@ -364,10 +364,10 @@ Public Class データダンプ
 
                 ' The raw file is written and closed before the .NES file is opened. If the second
                 ' write fails, the raw file is kept.
-                FSreader = New FileStream(Trim(保存ファイル名入力.Text), FileMode.Create, FileAccess.Write)
-                FSreader.Write(読取データ, 0, 出力サイズ)
-                FSreader.Close()
-                FSreader.Dispose()
+                FSwriter = New FileStream(Trim(保存ファイル名入力.Text), FileMode.Create, FileAccess.Write)
+                FSwriter.Write(読取データ, 0, 出力サイズ)
+                FSwriter.Close()
+                FSwriter.Dispose()
 
                 ' ".NES" is appended to the whole name, so "a.bin" becomes "a.bin.NES".
                 Dim fsrd As System.IO.FileStream = New System.IO.FileStream(Trim(保存ファイル名入力.Text) & ".NES", System.IO.FileMode.Create, System.IO.FileAccess.Write)

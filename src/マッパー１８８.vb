@@ -5,13 +5,13 @@ Module マッパー１８８
     ''' change is needed.
     ''' </summary>
     Public Function マッパー１８８_プログラム変更チェック() As Integer
-        Dim dm_level As Integer
+        Dim ret As Integer
 
-        dm_level = プログラム変更チェック(ram_mod_188_1)
-        If (dm_level = 0) Then
+        ret = プログラム変更チェック(ram_mod_188_1)
+        If (ret = 0) Then
             マッパー１８８_プログラム変更チェック = 0
         Else
-            マッパー１８８_プログラム変更チェック = dm_level
+            マッパー１８８_プログラム変更チェック = ret
         End If
 
 

@@ -21,7 +21,7 @@ Partial Public Class マルチカート選択
     ''' Builds a test image from a 16-byte header, 32 KB of program-side blocks, and 16 KB of font
     ''' tiles in four 4 KB pages.
     ''' </summary>
-    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles フォント作成ボタン.Click
+    Private Sub フォント作成ボタン_Click(sender As Object, e As EventArgs) Handles フォント作成ボタン.Click
 #Region "出力データの作成"
         Dim ヘッダデータ() As Byte = {&H4E, &H45, &H53, &H1A, &H2, &H2, &H40 Or &H10, &H40, &H0, &H0, &H0, &H0, &H0, &H0, &H0, &H0}
         Dim プログラムデータ(&H6000 - 1) As Byte

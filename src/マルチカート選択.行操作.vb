@@ -7,11 +7,11 @@ Partial Public Class マルチカート選択
 
         Dim i, カセット位置 As Integer
 
-        Dim バッファ(), ダンプファイル() As Byte
+        Dim バッファ(), ハート字形() As Byte
 
         建設日時 = "2014/06/25 12:34:56"
 
-        ReDim ダンプファイル(8)
+        ReDim ハート字形(8)
 
 
         マルチカート_HDL = Me
@@ -404,12 +404,12 @@ Partial Public Class マルチカート選択
         バッファ = {&H6C, &HFE, &HFE, &HFE, &HFE, &H7C, &H38, &H10}
 
 
-        ダンプファイル = バッファ
+        ハート字形 = バッファ
         ' Clear all &H2000 (8192) bytes first, then copy; reversing the order would wipe the
         ' copied bytes. The 8 bytes land at offsets &H1010 to &H1017.
         MemSet(FieldDefinitions.メニュー, &H0, &H2000)
 
-        MemCopy2(ダンプファイル, &H0, FieldDefinitions.メニュー, &H1010, &H8)
+        MemCopy2(ハート字形, &H0, FieldDefinitions.メニュー, &H1010, &H8)
 
         メニューフォント読込()
 
