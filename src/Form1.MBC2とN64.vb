@@ -968,7 +968,7 @@ Partial Public Class Form1
 
 				' The check below treats B(0) and B(1) as the reply. Only 8C followed by 00 ends
 				' the wait.
-				RES = DLL_USB_BULK_READ(CUSB_HANDLE, 8, B, 2)
+				RES = DLL_USB_BULK_READ(CUSB_HANDLE, GPFW_RPIPE, B, 2)
 
 				If (B(0) <> &H8C) OrElse (B(1) <> 0) Then
 					YES_NO = 0
@@ -1410,7 +1410,7 @@ Partial Public Class Form1
 				B(5) = &H42
 				カメレオンコマンド書込(B, 6)
 
-				RES = DLL_USB_BULK_READ(CUSB_HANDLE, 8, B, 2)
+				RES = DLL_USB_BULK_READ(CUSB_HANDLE, GPFW_RPIPE, B, 2)
 				If (B(0) <> &H8C) OrElse (B(1) <> 0) Then
 					YES_NO = 0
 				Else

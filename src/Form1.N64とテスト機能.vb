@@ -262,7 +262,7 @@ Partial Public Class Form1
             items(32) = &HED
 
             カメレオンコマンド書込(items, 33)
-            a = DLL_USB_BULK_READ(CUSB_HANDLE, 8, items, 1)
+            a = DLL_USB_BULK_READ(CUSB_HANDLE, GPFW_RPIPE, items, 1)
             ' Only bit 0 of the first byte in the array is taken as the data bit.
             Rdata = CStr((items(0) And 1))
 
@@ -733,7 +733,7 @@ Partial Public Class Form1
                     Next
                     カメレオンコマンド書込(items, 48)
                     'データパタン1(3)
-                    c = DLL_USB_BULK_READ(CUSB_HANDLE, 8, items, 16)
+                    c = DLL_USB_BULK_READ(CUSB_HANDLE, GPFW_RPIPE, items, 16)
 
                     ' Each 4-byte group is stored with its two 16-bit halves swapped. Received 11
                     ' 22 33 44 lands as 33 44 11 22, and the same swap repeats for items 4–15.

@@ -10,8 +10,8 @@ Partial Module Module1
             System.Media.SystemSounds.Beep.Play()
             Exit Function
         End If
-        ' Data goes to pipe &H1, while カメレオンコマンド書込 sends commands on &H0.
-        i = DLL_USB_BULK_WRITE(CUSB_HANDLE, &H1, buf, len)
+        ' Data goes to pipe GPFW_WPIPE, while カメレオンコマンド書込 sends commands on GPFW_CPIPE.
+        i = DLL_USB_BULK_WRITE(CUSB_HANDLE, GPFW_WPIPE, buf, len)
         カメレオンデータ書込 = i
     End Function
     'カメレオンＵＳＢへコマンドの書き込み
@@ -27,7 +27,7 @@ Partial Module Module1
             System.Media.SystemSounds.Beep.Play()
             Exit Function
         End If
-        i = DLL_USB_BULK_WRITE(CUSB_HANDLE, &H0, buf, len)
+        i = DLL_USB_BULK_WRITE(CUSB_HANDLE, GPFW_CPIPE, buf, len)
         カメレオンコマンド書込 = i
 
     End Function
@@ -194,7 +194,7 @@ Partial Module Module1
             buf(3) = バンク値 And &HFF
             buf(4) = 0
             buf(5) = 0
-            DLL_USB_BULK_WRITE(CUSB_HANDLE, 0, buf, 6)
+            DLL_USB_BULK_WRITE(CUSB_HANDLE, GPFW_CPIPE, buf, 6)
         Else
             tmp = バンク値 And &HFF
             ll = PRG_READ_L
@@ -446,18 +446,18 @@ Partial Module Module1
         ' Only whole 64-byte blocks are sent: put_len 200 gives 3 blocks, 192 bytes. 出力データ must
         ' hold num × 64 bytes.
         num = put_len \ GPFW_READ
-        ' &HB0 is the same value as GPFW_WRITEX; the block count goes high byte first.
-        buf(0) = &HB0
+        ' The block count goes high byte first.
+        buf(0) = GPFW_WRITEX
         buf(1) = (num \ 256)
         buf(2) = (num Mod 256)
         buf(3) = flag1
         buf(4) = flag2
-        DLL_USB_BULK_WRITE(CUSB_HANDLE, &H0, buf, 5)
+        DLL_USB_BULK_WRITE(CUSB_HANDLE, GPFW_CPIPE, buf, 5)
         For j = 0 To num - 1
             For i = 0 To 63
                 tmp_buf(i) = 出力データ(i + j * GPFW_READ)
             Next i
-            DLL_USB_BULK_WRITE(CUSB_HANDLE, &H0, tmp_buf, 64)
+            DLL_USB_BULK_WRITE(CUSB_HANDLE, GPFW_CPIPE, tmp_buf, 64)
         Next j
         ll = &HFE
         カメレオン入出力ポート設定(ll)

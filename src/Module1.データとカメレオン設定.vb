@@ -328,7 +328,7 @@ Partial Module Module1
         End If
 
         Dim ret As Integer
-        ret = DLL_USB_BULK_READ(CUSB_HANDLE, 8, buf, len)
+        ret = DLL_USB_BULK_READ(CUSB_HANDLE, GPFW_RPIPE, buf, len)
         Return (ret)
     End Function
 #End Region

@@ -111,7 +111,7 @@ Public Class テスト機能
                     '--------------------------------
                     'APIを呼ぶとイベント（DoEvents）が失われますのでコマンド発行後に必ず入れる
                     '--------------------------------
-                    result = DLL_USB_BULK_READ(CUSB_HANDLE, 8, data, 16)
+                    result = DLL_USB_BULK_READ(CUSB_HANDLE, GPFW_RPIPE, data, 16)
                     ' Within every 4 bytes the two 16-bit halves are swapped. For example,
                     ' data(0..1) land at offsets 2..3 and data(2..3) at 0..1. The write handler
                     ' sends bytes in the same swapped order, so a file saved here can be
@@ -306,7 +306,7 @@ Public Class テスト機能
                 '--------------------------------
                 'APIを呼ぶとイベント（DoEvents）が失われますのでコマンド発行後に必ず入れる
                 '--------------------------------
-                result = DLL_USB_BULK_READ(CUSB_HANDLE, 8, data, 2)
+                result = DLL_USB_BULK_READ(CUSB_HANDLE, GPFW_RPIPE, data, 2)
 
                 ' Both 0088 and FFFF are treated as a finished erase.
                 If ((data(0) = &H88) AndAlso (data(1) = 0)) OrElse ((data(0) = &HFF) AndAlso (data(1) = &HFF)) Then
@@ -528,7 +528,7 @@ Public Class テスト機能
                 '--------------------------------
                 'APIを呼ぶとイベント（DoEvents）が失われますのでコマンド発行後に必ず入れる
                 '--------------------------------
-                result = DLL_USB_BULK_READ(CUSB_HANDLE, 8, data, 2)
+                result = DLL_USB_BULK_READ(CUSB_HANDLE, GPFW_RPIPE, data, 2)
 
                 If ((data(0) = 0) AndAlso (data(1) = 0)) Then
                     Exit For

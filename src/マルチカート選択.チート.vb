@@ -540,8 +540,7 @@ Partial Public Class マルチカート選択
 
             対応戻り = MessageBox.Show("「" & XTRﾌﾙﾌｧｲﾙ名 & "」のXTRファイルがありません。" & vbCrLf & vbCrLf & "新規作成しますか？", "XTRファイルの新規作成", MessageBoxButtons.YesNo)
 
-            ' 7 is DialogResult.No.
-            If 対応戻り = 7 Then Exit Sub
+            If 対応戻り = DialogResult.No Then Exit Sub
             XTR新規作成 = 1
         End If
 
@@ -758,7 +757,7 @@ Partial Public Class マルチカート選択
         If NIN1画面保存読込_完了コード = 1 Then
 
             ' Clears all 64 rows before the loaded list is written back.
-            For loop1 = 0 To 63
+            For loop1 = 0 To 最大作成テーブル数 - 1
 
                 選択ファイル名(loop1).Text = ""
                 PRGページ数表示(loop1).Text = ""

@@ -173,7 +173,7 @@ Partial Public Class マルチカート選択
             Exit Sub
         End If
         ' All 64 rows are cleared; the row-number labels are left as they are.
-        For Ln = 0 To 63
+        For Ln = 0 To 最大作成テーブル数 - 1
             選択ファイル名(Ln).Text = ""
             PRGページ数表示(Ln).Text = ""
             CHRページ数表示(Ln).Text = ""

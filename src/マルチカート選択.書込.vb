@@ -729,7 +729,7 @@ Partial Public Class マルチカート選択
         Return 0
     End Function
 
-    '書き込みを始めるかを尋ねる。いいえ(7)なら 1
+    '書き込みを始めるかを尋ねる。いいえなら 1
     Private Function マルチカート書込確認() As Integer
         Dim 戻り値 As Integer
 
@@ -737,7 +737,7 @@ Partial Public Class マルチカート選択
         Call 書込予想時間算出２(20 + ((PRG2サイズ + CHR2サイズ) \ 1024) \ 速度率)
         戻り値 = MsgBox("ＲＡＭカセットの書き込みを開始しますか？" & vbCrLf & " 書き込み予想時間:" &
                                               書込予想時間算出２(20 + ((PRG2サイズ + CHR2サイズ) \ 1024) \ 速度率), MsgBoxStyle.YesNo)
-        If 戻り値 = 7 Then
+        If 戻り値 = vbNo Then
             Return 1
         End If
         Return 0
