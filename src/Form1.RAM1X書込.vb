@@ -391,7 +391,7 @@ Partial Public Class Form1
             ' A mismatch is logged with the 1-based bank number and neither stops verification nor
             ' changes the result.
             If Ret <> 0 Then
-                LIST_MSG("PRG 書込内容と読取内容が一致しません :" & CStr(i + 1))
+                LIST_MSG("PRG 書込内容と読取内容が一致しません :" & i + 1)
             End If
 
             adr = adr + &H4000

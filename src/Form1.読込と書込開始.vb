@@ -434,7 +434,7 @@ Partial Public Class Form1
             MsgBox("ＲＡＭカセットタイプ選択が無効です")
         End If
         ' The timer display is shown only if the progress bar moved.
-        If CDbl((プログレス.Value)) <> 0 Then タイマー表示()
+        If プログレス.Value <> 0 Then タイマー表示()
         プログレス.Value = 0
         残り時間表示.Text = ""
         プログレスＳＷ = 0

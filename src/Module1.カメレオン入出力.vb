@@ -2,7 +2,6 @@ Partial Module Module1
 
     'カメレオンＵＳＢへデータの書き込み
     Public Function カメレオンデータ書込(ByVal buf As Byte(), ByVal len As Integer) As Integer
-        Dim i As Integer
         ' Exit Function leaves the result at 0, so a missing device returns 0 without sending
         ' anything.
         If オープンＳＷ = 0 Then 'ＰＩＣ３２ＵＳＢのデバイスが未接続の場合
@@ -11,8 +10,7 @@ Partial Module Module1
             Exit Function
         End If
         ' Data goes to pipe GPFW_WPIPE, while カメレオンコマンド書込 sends commands on GPFW_CPIPE.
-        i = DLL_USB_BULK_WRITE(CUSB_HANDLE, GPFW_WPIPE, buf, len)
-        カメレオンデータ書込 = i
+        カメレオンデータ書込 = DLL_USB_BULK_WRITE(CUSB_HANDLE, GPFW_WPIPE, buf, len)
     End Function
     'カメレオンＵＳＢへコマンドの書き込み
     Public Function カメレオンコマンド書込(ByVal buf As Byte(), ByVal len As Integer) As Integer
@@ -21,14 +19,12 @@ Partial Module Module1
         '** 機能  　　 : カメレオンへコマンド転送                    **
         '** 戻り値　　 : 0:完了 1:エラー                             **
         '**************************************************************
-        Dim i As Integer
         If オープンＳＷ = 0 Then 'ＰＩＣ３２ＵＳＢのデバイスが未接続の場合
             メイン_HDL.ListView1.Items.Add(New ListViewItem("ＰＩＣ３２ＵＳＢ装置を使用出来ません"))
             System.Media.SystemSounds.Beep.Play()
             Exit Function
         End If
-        i = DLL_USB_BULK_WRITE(CUSB_HANDLE, GPFW_CPIPE, buf, len)
-        カメレオンコマンド書込 = i
+        カメレオンコマンド書込 = DLL_USB_BULK_WRITE(CUSB_HANDLE, GPFW_CPIPE, buf, len)
 
     End Function
     '==========================================================

@@ -201,7 +201,7 @@ Partial Module Module1
         Dim crcCalc As CRC32 = New CRC32()
         ' Crc must be set before CheckCrcTable is used. Table entries are signed 32-bit, so a
         ' checksum with the top bit set is stored as a negative number, as in -1733657429.
-        Crc = CInt(CRC32.Compute(&HFFFFFFFFUI, PRGデータ, PRGサイズ))
+        Crc = CRC32.Compute(&HFFFFFFFFUI, PRGデータ, PRGサイズ)
     End Sub
     ''' <summary>
     ''' Returns 1 on the first equal entry, and 0 when nothing matches or the array is empty.
@@ -327,9 +327,7 @@ Partial Module Module1
             Return (0)
         End If
 
-        Dim ret As Integer
-        ret = DLL_USB_BULK_READ(CUSB_HANDLE, GPFW_RPIPE, buf, len)
-        Return (ret)
+        Return DLL_USB_BULK_READ(CUSB_HANDLE, GPFW_RPIPE, buf, len)
     End Function
 #End Region
 End Module

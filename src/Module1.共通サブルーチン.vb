@@ -290,7 +290,7 @@ Partial Module Module1
         ' The pattern is hex pairs three characters apart, e.g. "A9 80 8D" for three bytes. msk
         ' holds at most 17.
         For pos = 1 To 検索文字列数 * 3 Step 3
-            msk(cnt) = CStr("&H" + Mid(検索文字列, pos, 2))
+            msk(cnt) = "&H" + Mid(検索文字列, pos, 2)
             cnt += 1
             If cnt = 検索文字列数 Then Exit For
         Next

@@ -133,7 +133,7 @@ Module Module2
                     ' 141*65536+32*256+0 = 9248768, the first MAP18_INS_LST entry.
                     m = CInt((WRKデータ(j + 0) * 256 * 256)) + CInt((WRKデータ(j + 2) * 256)) + CInt(WRKデータ(j + 1))
                     If m = MAP18_INS_LST(k) Then
-                        WRKデータ(j + 0) = CByte(32)
+                        WRKデータ(j + 0) = 32
                         ' The instruction becomes opcode 32 (JSR) with the target address stored
                         ' low byte first. For example, 23565 gives 13, 92.
                         WRKデータ(j + 1) = CByte(MAP18_ADR_LST(k) And 255)
@@ -155,46 +155,46 @@ Module Module2
                 ' is blotted out instead of redirected.
                 If (マッパー番号 = 19) And ((WRKデータ(j + 1) = 0) And ((WRKデータ(j + 2) = 72) Or (WRKデータ(j + 2) = 80))) Then
                     'マシーンロボクラシス等：チップ容量が多くＰＰの改造で解決できないもの
-                    WRKデータ(j + 0) = CByte(234)
-                    WRKデータ(j + 1) = CByte(234)
-                    WRKデータ(j + 2) = CByte(234)
+                    WRKデータ(j + 0) = 234
+                    WRKデータ(j + 1) = 234
+                    WRKデータ(j + 2) = 234
                 Else
-                    WRKデータ(j + 0) = CByte(32)
+                    WRKデータ(j + 0) = 32
                     WRKデータ(j + 1) = bk1
                     ' バンクアドレス変更Ｈ + bk2 must stay within 0-255; a larger sum keeps only its low 8 bits.
                     WRKデータ(j + 2) = CByte(バンクアドレス変更Ｈ + bk2)
                     'マッパー依存処理（マッパー４）２０１７．１１．１１
                     If (マッパー番号 = 4) And (bk1 = 0) Then
-                        WRKデータ(j + 0) = CByte(141)
+                        WRKデータ(j + 0) = 141
                         ' Operand $5FF7, low byte first.
-                        WRKデータ(j + 1) = CByte(&HF7)
-                        WRKデータ(j + 2) = CByte(&H5F)
+                        WRKデータ(j + 1) = &HF7
+                        WRKデータ(j + 2) = &H5F
                     End If
                     If (マッパー番号 = 4) And (bk1 = 4) Then
-                        WRKデータ(j + 0) = CByte(142)
-                        WRKデータ(j + 1) = CByte(&HF7)
-                        WRKデータ(j + 2) = CByte(&H5F)
+                        WRKデータ(j + 0) = 142
+                        WRKデータ(j + 1) = &HF7
+                        WRKデータ(j + 2) = &H5F
                     End If
                     If (マッパー番号 = 4) And (bk1 = 8) Then
-                        WRKデータ(j + 0) = CByte(140)
-                        WRKデータ(j + 1) = CByte(&HF7)
-                        WRKデータ(j + 2) = CByte(&H5F)
+                        WRKデータ(j + 0) = 140
+                        WRKデータ(j + 1) = &HF7
+                        WRKデータ(j + 2) = &H5F
                     End If
                     'マッパー依存処理（マッパー６９）２０１８．３．１
                     If (マッパー番号 = 69) And (bk1 = 0) Then
-                        WRKデータ(j + 0) = CByte(141)
-                        WRKデータ(j + 1) = CByte(&HF7)
-                        WRKデータ(j + 2) = CByte(&H5F)
+                        WRKデータ(j + 0) = 141
+                        WRKデータ(j + 1) = &HF7
+                        WRKデータ(j + 2) = &H5F
                     End If
                     If (マッパー番号 = 69) And (bk1 = 4) Then
-                        WRKデータ(j + 0) = CByte(142)
-                        WRKデータ(j + 1) = CByte(&HF7)
-                        WRKデータ(j + 2) = CByte(&H5F)
+                        WRKデータ(j + 0) = 142
+                        WRKデータ(j + 1) = &HF7
+                        WRKデータ(j + 2) = &H5F
                     End If
                     If (マッパー番号 = 69) And (bk1 = 8) Then
-                        WRKデータ(j + 0) = CByte(140)
-                        WRKデータ(j + 1) = CByte(&HF7)
-                        WRKデータ(j + 2) = CByte(&H5F)
+                        WRKデータ(j + 0) = 140
+                        WRKデータ(j + 1) = &HF7
+                        WRKデータ(j + 2) = &H5F
                     End If
                 End If
             End If

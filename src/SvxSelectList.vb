@@ -106,7 +106,7 @@ Public Class SVX選択リスト
             j = CType(ListView1.Items(i).SubItems.Item(0).Text, Integer)
             ' List rows skip empty slots, so the slot index is recovered from the shown number by
             ' reversing mnu_no: 0 gives 9, n gives n - 1.
-            If j = CType("0", Double) Then
+            If j = 0 Then
                 j = 9
             Else
                 j = j - 1

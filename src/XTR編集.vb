@@ -3,7 +3,6 @@ Imports System.Text
 Public Class XTR編集
     Private Sub XTR編集_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim sr As StreamReader
-        Dim d As String
 
         ' When creating a new file the box starts empty, and a missing file is treated the same
         ' way.
@@ -15,8 +14,7 @@ Public Class XTR編集
             Exit Sub
         End If
         sr = New StreamReader(XTMファイル名, Encoding.GetEncoding("shift_jis"))
-        d = sr.ReadToEnd()
-        TextBox1.Text = d
+        TextBox1.Text = sr.ReadToEnd()
         sr.Close()
     End Sub
     Private Sub 保存するボタン_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 保存するボタン.Click

@@ -101,7 +101,7 @@ Partial Public Class マルチカート選択
             If StrComp(拡張子, ".nes", CompareMethod.Text) = 0 Then
                 fs.Read(NESヘダー, 0, 16)
 
-                マッパー番号 = (NESヘダー(7) And &HF0) Or CByte(NESヘダー(6) >> 4)
+                マッパー番号 = (NESヘダー(7) And &HF0) Or (NESヘダー(6) >> 4)
                 If マッパータイプ = 0 Then
                     If マッパー番号 <> 0 And マッパー番号 <> 2 Then
                         If 初期設定完了2 = 1 Then
