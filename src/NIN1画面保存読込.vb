@@ -241,7 +241,6 @@ Public Class NIN1画面保存読込
                 テキストＲＷ.WriteLine(書込内容) ' 1行起動を書き込む
             Next
             テキストＲＷ.Flush()
-            テキストＲＷ.Close()
 
         Catch ex As Exception
             Console.WriteLine("ファイルに書込めません:")
