@@ -221,9 +221,9 @@ Partial Public Class Form1
 
             データ読取(読取データ, &H4000)
 
-            ' Bank i is compared with WRKデータ at i * &H4000, so bank 7 is checked against offset
-            ' &H1C000.
-            ret = MemComp(読取データ, 0, WRKデータ, i * &H4000, &H4000)
+            ' Bank i is compared with WRKデータ at i * &H4000, wrapped at PRGサイズ as the write loop
+            ' does, so with PRGサイズ = &H8000 bank 7 is checked against offset &H4000.
+            ret = MemComp(読取データ, 0, WRKデータ, (i * &H4000) Mod PRGサイズ, &H4000)
             If ret <> 0 Then
                 LIST_MSG("PRG 書込内容と読取内容が一致しません " & i + 1)
             End If

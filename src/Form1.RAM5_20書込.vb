@@ -265,6 +265,9 @@ Partial Public Class Form1
                     If ret = 0 Then
                         startaddr += 8192
                         endaddr += 8192
+                        If startaddr = CHRサイズ Then
+                            startaddr = 0
+                        End If
                     Else
 
 

@@ -185,7 +185,7 @@ Partial Module Module1
                 End If
             Next サムセグメント
             If 区分 = 0 Then
-                If バンク = 2 Or バンク = 6 Or バンク = 10 Or バンク = 14 Or バンク = 18 Or バンク = 22 Or バンク = 26 Or バンク = 30 Or バンク = 34 Or バンク = 38 Or バンク = 42 Or バンク = 48 Or バンク = 52 Or バンク = 56 Or バンク = 64 Then
+                If バンク = 2 Or バンク = 6 Or バンク = 10 Or バンク = 14 Or バンク = 18 Or バンク = 22 Or バンク = 26 Or バンク = 30 Or バンク = 34 Or バンク = 38 Or バンク = 42 Or バンク = 46 Or バンク = 50 Or バンク = 54 Or バンク = 58 Or バンク = 62 Then
                     listview1.Items.Add(New ListViewItem("                                                         : ** " & Right(Hex(サム値), 2)))
                     サム値 = 0
                     ' 上位バンク stays 0 unless 回数 is at least 16, because it is only set inside that

@@ -69,6 +69,11 @@ Partial Public Class マルチカート選択
                     戻り値 = 1
                     GoTo マルチカート_ファイル読込_EXIT
                 End If
+                If StrComp(拡張子, ".nsf", CompareMethod.Text) <> 0 And ＮＳＦモード = 1 Then
+                    MsgBox("拡張子はNSFしか読めません")
+                    戻り値 = 1
+                    GoTo マルチカート_ファイル読込_EXIT
+                End If
         End Select
 
         fs = New IO.FileStream(フルファイル名, FileMode.Open, FileAccess.Read)

@@ -398,7 +398,7 @@ Partial Public Class マルチカート選択
 
                         chr_tmp = TMPデータ(&H2E00 + ((カウント * 8) + 2))
                         If chr_tmp >= tmp_ctrl + chr_tmp \ 2 Then
-                            TMPデータ(&H2E00 + ((カウント * 8) + 0)) = TMPデータ(&H2E00 + ((カウント * 8) + 0)) + 4
+                            TMPデータ(&H2E00 + ((カウント * 8) + 2)) = TMPデータ(&H2E00 + ((カウント * 8) + 2)) + 4
                         End If
                     Next
 

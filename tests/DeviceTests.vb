@@ -80,6 +80,7 @@ Public Class DeviceTests
     <InlineData("マッパー１【２Ｍ＋１Ｍ】", 1, 2, 1)>
     <InlineData("マッパー１【２Ｍ＋１Ｍ】", 3, 2, 2)>
     <InlineData("マッパー１【２Ｍ＋１Ｍ】", 66, 8, 2)>
+    <InlineData("マッパー１【２Ｍ＋１Ｍ】", 66, 2, 2)>
     <InlineData("マッパー４【４Ｍ＋２Ｍ】", 0, 2, 1)>
     <InlineData("マッパー４【４Ｍ＋２Ｍ】", 3, 2, 2)>
     <InlineData("マッパー４【４Ｍ＋２Ｍ】", 4, 2, 2)>
@@ -154,6 +155,12 @@ Public Class DeviceTests
         d.保存ファイル名入力.Text = Path.Combine(Path.GetTempPath(), "rcw_test", "dump.bin")
         d.保存.PerformClick()
         Assert.Equal(期待, File.ReadAllBytes(d.保存ファイル名入力.Text))
+        '32K 毎に 8M（64 バンク）読むと、４バンク毎に 16 個のサムが出る
+        d.マッパー番号選択.Text = "マッパー１(32K)"
+        d.サイズ８Ｍ.Checked = True
+        d.ListView1.Items.Clear()
+        d.表示.PerformClick()
+        Assert.Equal(16, 一覧(d.ListView1).Where(Function(s) s.Contains(": ** ")).Count())
         d.Close()
     End Sub
 

@@ -131,6 +131,20 @@ Public Class MultiCartR5Tests
         Assert.Equal(&H80000 \ &H2000, CInt(d(5)))
         Assert.Equal(5, (d(6) >> 4) Or (d(7) And &HF0))
         Assert.Equal(16 + &H100000 + &H80000, d.Length)
+        'マッパー２１の２つ目の版（&H3C74D が 8D 00 80）の書換では、並んだ呼出が重ならない
+        Dim m21 = NESイメージ(21, 16, 1)
+        m21(16 + &H3C74D) = &H8D : m21(16 + &H3C74E) = 0 : m21(16 + &H3C74F) = &H80
+        File.Delete(出力)
+        f = Ｎｉｎ１画面("マッパー５【８Ｍ＋４Ｍ】", {一時ファイル("r5_m21.nes", m21)})
+        NES出力フラグ = 1
+        f.NESファイル名入力.Text = 出力
+        f.NESファイル作成.PerformClick()
+        NES出力フラグ = 0
+        f.Close()
+        d = File.ReadAllBytes(出力)
+        For Each 番地 In {&H3F956, &H3F95B, &H3FB23}
+            Assert.Equal({&H20, If(番地 = &H3F956, &HAE, &HB1), &H5C}, d.Skip(16 + 番地).Take(3).Select(Function(b) CInt(b)))
+        Next
     End Sub
 
     <Fact>

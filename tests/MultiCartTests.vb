@@ -72,6 +72,11 @@ Public Class MultiCartTests
             ドロップ(w.選択ファイル名(13), 一時ファイル("memo.txt", {1, 2, 3}))
             Assert.Equal("拡張子はNESしか読めません", メッセージ.Last())
             Assert.Equal("", w.選択ファイル名(13).Text)
+            w.NsfModeInput.Checked = True
+            ドロップ(w.選択ファイル名(14), 一時ファイル("memo.txt", {1, 2, 3}))
+            w.NsfModeInput.Checked = False
+            Assert.Contains("拡張子はNSFしか読めません", メッセージ)
+            Assert.Equal("", w.選択ファイル名(14).Text)
         Finally
             閉じる(w)
         End Try
